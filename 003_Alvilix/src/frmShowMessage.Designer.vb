@@ -1,0 +1,144 @@
+Partial Class frmShowMessage
+	Inherits System.Windows.Forms.Form
+
+	'Form overrides dispose to clean up the component list.
+	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+		If disposing Then
+			If Not (components Is Nothing) Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(disposing)
+	End Sub
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents BtnOk As System.Windows.Forms.Button
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+	'Required by the Windows Form Designer
+	Private components As System.ComponentModel.IContainer
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents pnlBottm As System.Windows.Forms.Panel
+    Friend WithEvents TxtMessage As System.Windows.Forms.TextBox
+
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.
+	'Do not modify it using the code editor.
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+		Me.components = New System.ComponentModel.Container
+		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmShowMessage))
+		Me.Panel1 = New System.Windows.Forms.Panel
+		Me.PictureBox3 = New System.Windows.Forms.PictureBox
+		Me.PictureBox1 = New System.Windows.Forms.PictureBox
+		Me.BtnOk = New System.Windows.Forms.Button
+		Me.PictureBox2 = New System.Windows.Forms.PictureBox
+		Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+		Me.pnlBottm = New System.Windows.Forms.Panel
+		Me.TxtMessage = New System.Windows.Forms.TextBox
+		Me.Panel1.SuspendLayout()
+		Me.pnlBottm.SuspendLayout()
+		Me.SuspendLayout()
+		'
+		'Panel1
+		'
+		Me.Panel1.BackColor = System.Drawing.Color.White
+		Me.Panel1.Controls.Add(Me.PictureBox3)
+		Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+		Me.Panel1.Location = New System.Drawing.Point(0, 0)
+		Me.Panel1.Name = "Panel1"
+		Me.Panel1.Size = New System.Drawing.Size(504, 50)
+		Me.Panel1.TabIndex = 6
+		'
+		'PictureBox3
+		'
+		Me.PictureBox3.BackColor = System.Drawing.Color.White
+		Me.PictureBox3.Image = CType(resources.GetObject("PictureBox3.Image"), System.Drawing.Image)
+		Me.PictureBox3.Location = New System.Drawing.Point(9, 11)
+		Me.PictureBox3.Name = "PictureBox3"
+		Me.PictureBox3.Size = New System.Drawing.Size(224, 32)
+		Me.PictureBox3.TabIndex = 6
+		Me.PictureBox3.TabStop = False
+		'
+		'PictureBox1
+		'
+		Me.PictureBox1.BackColor = System.Drawing.Color.White
+		Me.PictureBox1.Location = New System.Drawing.Point(1, 11)
+		Me.PictureBox1.Name = "PictureBox1"
+		Me.PictureBox1.Size = New System.Drawing.Size(224, 32)
+		Me.PictureBox1.TabIndex = 10
+		Me.PictureBox1.TabStop = False
+		'
+		'BtnOk
+		'
+		Me.BtnOk.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+		Me.BtnOk.BackColor = System.Drawing.SystemColors.Control
+		Me.BtnOk.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.BtnOk.Location = New System.Drawing.Point(416, 1)
+		Me.BtnOk.Name = "BtnOk"
+		Me.BtnOk.Size = New System.Drawing.Size(80, 23)
+		Me.BtnOk.TabIndex = 1
+		Me.BtnOk.Text = "&Ok"
+		'
+		'PictureBox2
+		'
+		Me.PictureBox2.BackColor = System.Drawing.Color.Silver
+		Me.PictureBox2.Image = CType(resources.GetObject("PictureBox2.Image"), System.Drawing.Image)
+		Me.PictureBox2.Location = New System.Drawing.Point(12, 55)
+		Me.PictureBox2.Name = "PictureBox2"
+		Me.PictureBox2.Size = New System.Drawing.Size(28, 28)
+		Me.PictureBox2.TabIndex = 12
+		Me.PictureBox2.TabStop = False
+		'
+		'ImageList1
+		'
+		Me.ImageList1.ImageSize = New System.Drawing.Size(28, 28)
+		Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+		Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+		'
+		'pnlBottm
+		'
+		Me.pnlBottm.Controls.Add(Me.BtnOk)
+		Me.pnlBottm.Dock = System.Windows.Forms.DockStyle.Bottom
+		Me.pnlBottm.Location = New System.Drawing.Point(0, 81)
+		Me.pnlBottm.Name = "pnlBottm"
+		Me.pnlBottm.Size = New System.Drawing.Size(504, 28)
+		Me.pnlBottm.TabIndex = 13
+		'
+		'TxtMessage
+		'
+		Me.TxtMessage.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+					Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+		Me.TxtMessage.BackColor = System.Drawing.Color.FromArgb(CType(224, Byte), CType(224, Byte), CType(224, Byte))
+		Me.TxtMessage.Cursor = System.Windows.Forms.Cursors.Default
+		Me.TxtMessage.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.TxtMessage.ImeMode = System.Windows.Forms.ImeMode.NoControl
+		Me.TxtMessage.Location = New System.Drawing.Point(52, 55)
+		Me.TxtMessage.Multiline = True
+		Me.TxtMessage.Name = "TxtMessage"
+		Me.TxtMessage.ReadOnly = True
+		Me.TxtMessage.Size = New System.Drawing.Size(445, 22)
+		Me.TxtMessage.TabIndex = 14
+		Me.TxtMessage.Text = ""
+		'
+		'frmShowMessage
+		'
+		Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+		Me.BackColor = System.Drawing.Color.FromArgb(CType(224, Byte), CType(224, Byte), CType(224, Byte))
+		Me.ClientSize = New System.Drawing.Size(504, 109)
+		Me.ControlBox = False
+		Me.Controls.Add(Me.TxtMessage)
+		Me.Controls.Add(Me.pnlBottm)
+		Me.Controls.Add(Me.PictureBox2)
+		Me.Controls.Add(Me.Panel1)
+		Me.Controls.Add(Me.PictureBox1)
+		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+		Me.Name = "frmShowMessage"
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+		Me.Text = "ObriRa (Standard Edition)"
+		Me.Panel1.ResumeLayout(False)
+		Me.pnlBottm.ResumeLayout(False)
+		Me.ResumeLayout(False)
+
+	End Sub
+
+End Class
