@@ -28,6 +28,9 @@ Public Class Init
             End If
         End If
 
+        'Initialize the Clp licensing session that EndLicensing ends at shutdown
+        InitializeLicensing()
+
         ' Licensing setup sits outside this Try, so its exceptions are not shown here. If Create
         ' throws, no application events are registered.
         Try
