@@ -113,33 +113,32 @@ Namespace Microsoft.Office.Interop.PowerPoint
             g.Restore(State)
         End Sub
 
-        ' Greyscale, brightness and contrast as the picture format asks; 0.5 and 0.5 leave the colours alone.
+        ' Greyscale, brightness and contrast as the picture format asks; 0.5 and 0.5 leave the colours alone. The picture is
+        ' drawn in its own pixels, scaled into the box (libgdiplus ignores the world transform when drawing to three points).
         Private Sub DrawPicture(ByVal g As Graphics, ByVal Item As Shape, ByVal Box As RectangleF)
             Dim Format As PictureFormat = Item.PictureFormat
-            Using Stream As New MemoryStream(Item.PictureData), Picture As Image = Image.FromStream(Stream)
-                Dim Target() As PointF = {Box.Location, New PointF(Box.Right, Box.Top), New PointF(Box.Left, Box.Bottom)}
-                Dim Source As New RectangleF(0, 0, Picture.Width, Picture.Height)
-                If Format.ColorType = MsoPictureColorType.msoPictureAutomatic AndAlso Format.Brightness = 0.5F AndAlso Format.Contrast = 0.5F Then
-                    g.DrawImage(Picture, Target, Source, GraphicsUnit.Pixel)
-                    Exit Sub
-                End If
-                Dim Gain As Single = Format.Contrast * 2
-                Dim Offset As Single = 0.5F * (1 - Gain) + (Format.Brightness - 0.5F) * 2
-                Dim Colours As New ColorMatrix
-                If Format.ColorType = MsoPictureColorType.msoPictureGrayscale Then
-                    For Row As Integer = 0 To 2
-                        For Column As Integer = 0 To 2
-                            Colours(Row, Column) = {0.3F, 0.59F, 0.11F}(Row) * Gain
+            Using Stream As New MemoryStream(Item.PictureData), Picture As Image = Image.FromStream(Stream), Attributes As New ImageAttributes
+                If Format.ColorType <> MsoPictureColorType.msoPictureAutomatic OrElse Format.Brightness <> 0.5F OrElse Format.Contrast <> 0.5F Then
+                    Dim Gain As Single = Format.Contrast * 2
+                    Dim Offset As Single = 0.5F * (1 - Gain) + (Format.Brightness - 0.5F) * 2
+                    Dim Colours As New ColorMatrix
+                    If Format.ColorType = MsoPictureColorType.msoPictureGrayscale Then
+                        For Row As Integer = 0 To 2
+                            For Column As Integer = 0 To 2
+                                Colours(Row, Column) = {0.3F, 0.59F, 0.11F}(Row) * Gain
+                            Next
                         Next
-                    Next
-                Else
-                    Colours.Matrix00 = Gain : Colours.Matrix11 = Gain : Colours.Matrix22 = Gain
-                End If
-                Colours.Matrix40 = Offset : Colours.Matrix41 = Offset : Colours.Matrix42 = Offset
-                Using Attributes As New ImageAttributes
+                    Else
+                        Colours.Matrix00 = Gain : Colours.Matrix11 = Gain : Colours.Matrix22 = Gain
+                    End If
+                    Colours.Matrix40 = Offset : Colours.Matrix41 = Offset : Colours.Matrix42 = Offset
                     Attributes.SetColorMatrix(Colours)
-                    g.DrawImage(Picture, Target, Source, GraphicsUnit.Pixel, Attributes)
-                End Using
+                End If
+                Dim State As GraphicsState = g.Save()
+                g.TranslateTransform(Box.X, Box.Y)
+                g.ScaleTransform(Box.Width / Picture.Width, Box.Height / Picture.Height)
+                g.DrawImage(Picture, New Rectangle(0, 0, Picture.Width, Picture.Height), 0, 0, Picture.Width, Picture.Height, GraphicsUnit.Pixel, Attributes)
+                g.Restore(State)
             End Using
         End Sub
 
@@ -175,10 +174,16 @@ Namespace Microsoft.Office.Interop.PowerPoint
             Return Flat
         End Function
 
-        ''' <summary>A placeable Windows metafile holding the bitmap as one StretchDIB record (96 units an inch).</summary>
+        ''' <summary>
+        ''' A placeable Windows metafile holding the bitmap as one StretchDIB record (96 units an inch). The DIB is 16-bit
+        ''' RGB 565 with bit fields, and its stated image size counts the header and masks too (the record carries that
+        ''' many bytes): libgdiplus sizes a 24-bit DIB without its header and can't play it, a bit-field one it sizes by
+        ''' biSizeImage.
+        ''' </summary>
         Private Function Metafile(ByVal Picture As Bitmap) As Byte()
             Dim W As Integer = Picture.Width, H As Integer = Picture.Height
-            Dim RowBytes As Integer = (W * 3 + 3) And Not 3
+            Dim RowBytes As Integer = (W * 2 + 3) And Not 3
+            Dim DibBytes As Integer = 52 + RowBytes * H
             Using Stream As New MemoryStream, Out As New BinaryWriter(Stream)
                 ' Placeable header; its checksum is the XOR of its first ten words.
                 Dim Header() As UShort = {&HCDD7US, &H9AC6US, 0, 0, 0, CUShort(W), CUShort(H), 96, 0, 0}
@@ -188,12 +193,12 @@ Namespace Microsoft.Office.Interop.PowerPoint
                     Checksum = Checksum Xor Word
                 Next
                 Out.Write(Checksum)
-                Dim DibWords As Integer = (40 + RowBytes * H) \ 2
-                Dim StretchWords As Integer = 14 + DibWords
+                Dim StretchWords As Integer = 14 + (DibBytes + 52) \ 2
                 ' META_HEADER: memory metafile, 9-word header, version 3.0, size, no objects, largest record.
                 Out.Write(1US) : Out.Write(9US) : Out.Write(&H300US)
-                Out.Write(9 + 5 + 5 + StretchWords + 3) : Out.Write(0US) : Out.Write(StretchWords) : Out.Write(0US)
-                ' SETWINDOWORG (y, x) and SETWINDOWEXT (height, width).
+                Out.Write(9 + 4 + 5 + 5 + StretchWords + 3) : Out.Write(0US) : Out.Write(StretchWords) : Out.Write(0US)
+                ' SETMAPMODE (MM_ANISOTROPIC), SETWINDOWORG (y, x) and SETWINDOWEXT (height, width).
+                Out.Write(4) : Out.Write(&H103US) : Out.Write(8US)
                 Out.Write(5) : Out.Write(&H20BUS) : Out.Write(0S) : Out.Write(0S)
                 Out.Write(5) : Out.Write(&H20CUS) : Out.Write(CShort(H)) : Out.Write(CShort(W))
                 ' STRETCHDIB: SRCCOPY, DIB_RGB_COLORS, source height, width, y, x, destination height, width, y, x.
@@ -201,19 +206,27 @@ Namespace Microsoft.Office.Interop.PowerPoint
                 For Each Value As Short In {CShort(H), CShort(W), 0S, 0S, CShort(H), CShort(W), 0S, 0S}
                     Out.Write(Value)
                 Next
-                ' BITMAPINFOHEADER and the rows, bottom-up, blue-green-red.
-                Out.Write(40) : Out.Write(W) : Out.Write(H) : Out.Write(1US) : Out.Write(24US) : Out.Write(0)
-                Out.Write(RowBytes * H) : Out.Write(3780) : Out.Write(3780) : Out.Write(0) : Out.Write(0)
+                ' BITMAPINFOHEADER (BI_BITFIELDS), the red, green and blue masks, then the rows bottom-up.
+                Out.Write(40) : Out.Write(W) : Out.Write(H) : Out.Write(1US) : Out.Write(16US) : Out.Write(3)
+                Out.Write(DibBytes) : Out.Write(3780) : Out.Write(3780) : Out.Write(0) : Out.Write(0)
+                Out.Write(&HF800) : Out.Write(&H7E0) : Out.Write(&H1F)
                 Dim Bits As BitmapData = Picture.LockBits(New Rectangle(0, 0, W, H), ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
                 Try
+                    Dim Source(W * 3 - 1) As Byte
                     Dim Row(RowBytes - 1) As Byte
                     For Y As Integer = H - 1 To 0 Step -1
-                        System.Runtime.InteropServices.Marshal.Copy(IntPtr.Add(Bits.Scan0, Y * Bits.Stride), Row, 0, W * 3)
+                        System.Runtime.InteropServices.Marshal.Copy(IntPtr.Add(Bits.Scan0, Y * Bits.Stride), Source, 0, W * 3)
+                        For X As Integer = 0 To W - 1
+                            Dim Pixel As Integer = (CInt(Source(X * 3 + 2)) >> 3) << 11 Or (CInt(Source(X * 3 + 1)) >> 2) << 5 Or CInt(Source(X * 3)) >> 3
+                            Row(X * 2) = CByte(Pixel And &HFF)
+                            Row(X * 2 + 1) = CByte(Pixel >> 8)
+                        Next
                         Out.Write(Row)
                     Next
                 Finally
                     Picture.UnlockBits(Bits)
                 End Try
+                Out.Write(New Byte(51) {})
                 ' META_EOF.
                 Out.Write(3) : Out.Write(0US)
                 Out.Flush()
