@@ -268,12 +268,6 @@ Namespace Microsoft.Office.Core
             End Get
         End Property
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Bars.Count
-            End Get
-        End Property
-
         ''' <summary>A bar by its name or by its 1-based index.</summary>
         Default Public ReadOnly Property Item(ByVal Index As Object) As CommandBar
             Get
@@ -430,8 +424,6 @@ Namespace Microsoft.Office.Core
             End Select
             Control.Id = If(CommandBars.Given(Id) AndAlso CInt(Id) <> 0, CInt(Id), 1)
             Control.Type = ControlType
-            If CommandBars.Given(Parameter) Then Control.Parameter = CStr(Parameter)
-            Control.Temporary = CommandBars.Given(Temporary) AndAlso CBool(Temporary)
             Control.Parent = Me
             Dim Position As Integer = Items.Count + 1
             If CommandBars.Given(Before) Then Position = CInt(Before)
@@ -487,10 +479,8 @@ Namespace Microsoft.Office.Core
             Me.Owner = Owner
         End Sub
 
-        Public Property Id As Integer
-        Public Property Type As MsoControlType
-        Public Property Parameter As String = ""
-        Public Property Temporary As Boolean
+        Friend Property Id As Integer
+        Friend Property Type As MsoControlType
         Public Property Tag As String = ""
         Public Property DescriptionText As String = ""
         Public Property OnAction As String = ""

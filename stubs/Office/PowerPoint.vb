@@ -302,12 +302,6 @@ Namespace Microsoft.Office.Interop.PowerPoint
 
         Default Public ReadOnly Property Item(ByVal Index As Object) As Presentation
             Get
-                If TypeOf Index Is String Then
-                    For Each Pres As Presentation In Items
-                        If String.Equals(Pres.Name, CStr(Index), StringComparison.OrdinalIgnoreCase) OrElse Pres.FullName = CStr(Index) Then Return Pres
-                    Next
-                    Throw New ArgumentException("No open presentation is named '" & CStr(Index) & "'.")
-                End If
                 Dim i As Integer = CInt(Index)
                 If i < 1 OrElse i > Items.Count Then Throw New ArgumentOutOfRangeException("Index")
                 Return Items(i - 1)
@@ -794,7 +788,6 @@ Namespace Microsoft.Office.Interop.PowerPoint
     End Class
 
     Public Class ShapeRange
-        Implements IEnumerable
 
         Private ReadOnly Items As List(Of Shape)
 
@@ -864,10 +857,6 @@ Namespace Microsoft.Office.Interop.PowerPoint
                 End If
             Next
             Return Container.Insert(Position, NewGroup, "Group")
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Items.ToArray().GetEnumerator()
         End Function
 
     End Class
@@ -1510,12 +1499,6 @@ Namespace Microsoft.Office.Interop.PowerPoint
 
         Friend ReadOnly Items As New List(Of Sequence)
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Items.Count
-            End Get
-        End Property
-
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return Items.ToArray().GetEnumerator()
         End Function
@@ -1528,12 +1511,6 @@ Namespace Microsoft.Office.Interop.PowerPoint
         Friend ReadOnly Items As New List(Of Effect)
         ' The name of the shape whose click starts an interactive sequence.
         Friend Trigger As String = ""
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Items.Count
-            End Get
-        End Property
 
         Public Function ConvertToAnimateBackground(ByVal Effect As Effect, ByVal AnimateBackground As MsoTriState) As Effect
             Effect.EffectInformation.AnimateBackground = If(AnimateBackground = MsoTriState.msoFalse, MsoTriState.msoFalse, MsoTriState.msoTrue)
