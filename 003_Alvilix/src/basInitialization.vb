@@ -308,7 +308,7 @@ Public Module basInitialization
 
         ' The help file is looked for beside the assembly, even when the INI came from the host's
         ' startup folder.
-        gWinHelp.Filename = strCurAsseblyLocation.Substring(0, strCurAsseblyLocation.LastIndexOf("\")) & "\obrira_help.chm"
+        gWinHelp.Filename = strCurAsseblyLocation.Substring(0, strCurAsseblyLocation.LastIndexOf(System.IO.Path.DirectorySeparatorChar)) & "\obrira_help.chm"
 
         objStandCompress = Nothing
 
@@ -441,7 +441,7 @@ Public Module basInitialization
               lngResults = WritePrivateProfileString(sOptionName, "ResolutionWidth", CStr(.ResolutionWidth), sFileName)
             If .ResolutionHeight > 1 Then _
               lngResults = WritePrivateProfileString(sOptionName, "ResolutionHeight", CStr(.ResolutionHeight), sFileName)
-            lngResults = WritePrivateProfileString(sOptionName, "AdvancedCompression", CStr(.AdvancedCompression), sFileName)
+            lngResults = WritePrivateProfileString(sOptionName, "StandardCompression", CStr(.StandardCompression), sFileName)
             lngResults = WritePrivateProfileString(sOptionName, "OptimizeOLEEmbedded", CStr(.OptimizeOLEEmbedded), sFileName)
 
             Select Case .ImageDPI
@@ -481,7 +481,7 @@ Public Module basInitialization
     ''' </summary>
     Function APICleanString(ByVal sStr As String) As String
         Dim iPos As Short
-        iPos = InStr(sStr, Chr$(0))
+        iPos = InStr(sStr, Chr(0))
         If iPos > 0 Then
             APICleanString = Trim$(Left$(sStr, iPos - 1))
         Else
