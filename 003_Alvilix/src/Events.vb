@@ -19,6 +19,27 @@ Public Class Events
         End Try
     End Sub
 
+    Public Sub RegisterEventsWord()
+        Try
+
+            Dim officeUIRef As OfficeUI = Connection.Init.OfficeUI
+            officeUIRef = Nothing
+
+        Catch Ex As Exception
+        End Try
+
+    End Sub
+
+    Public Sub UnRegisterEventsWord()
+        Try
+
+            Dim officeUIRef As OfficeUI = Connection.Init.OfficeUI
+            officeUIRef = Nothing
+
+        Catch Ex As Exception
+        End Try
+    End Sub
+
     Public Sub RegisterEventsOutlook()
         Try
 

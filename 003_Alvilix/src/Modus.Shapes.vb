@@ -599,7 +599,7 @@ LoadImageFile_Exit:
                     If objCurrStandardCompression.ImageResizeOversized Then
                         ' The factor scales both sides equally; for example, 1600x1200 at 0.5
                         ' becomes 800x600.
-                        ImageRange = objCurrStandardCompression(shape_In)
+                        ImageRange = objCurrStandardCompression.ResizeFactor(shape_In)
                         If Not ImageObject.Resize(CInt(ImageObject.Width * ImageRange), CInt(ImageObject.Height * ImageRange)) Then
                             Tracing.TraceWarning(Me, ResourceMessages.MdsShps_PrcShp_TWOS)
                             Exit Sub

@@ -127,6 +127,12 @@ Public Module basInitialization
         OptCustomDefaults = 6
     End Enum
 
+    ' The levels of the compress dialog's CompressLevel control.
+    Public Const BasicCompression As Integer = OPTION_BUTTONS.OptLow
+    Public Const StandardCompression As Integer = OPTION_BUTTONS.optMedium
+    Public Const StrongCompression As Integer = OPTION_BUTTONS.OptHigh
+    Public Const AdvancedCompression As Integer = OPTION_BUTTONS.OptCustom
+
     Public collStandardCompression As New ArrayList
     Public Enum COMPRESSION_LEVEL
         CL_None = 0

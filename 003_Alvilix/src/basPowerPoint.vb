@@ -121,6 +121,49 @@ Module basPowerPoint
         On Error GoTo 0
         PresentationSaveAs = bRetVal
     End Function
+    ''' <summary>
+    ''' Before compressing: a presentation never saved or with unsaved changes is compressed from
+    ''' its file, so the user is asked to save it now (Save As dialog when it has no file yet).
+    ''' Returns False when the user declines, cancels the Save As dialog or the save fails.
+    ''' </summary>
+    Public Function PresentationPromptUserSave(ByVal objPresentation As PowerPoint.Presentation) As Boolean
+        Dim sMsg As String
+        Dim sFileName As String
+        If objPresentation.Path <> "" And objPresentation.Saved = MsoTriState.msoTrue Then
+            Tracing.TraceInformation("Source File", "'" & objPresentation.Name & "' " & ResourceMessages.BasPPT_PresPrm_NoChg)
+            Return True
+        End If
+        If objPresentation.Path = "" Then
+            sMsg = ResourceMessages.BasePPT_PresPrm_NSve
+        Else
+            sMsg = ResourceMessages.BasPPT_PresPrm_SvChg
+        End If
+        sMsg = "'" & objPresentation.Name & "' " & sMsg & vbCrLf & vbCrLf & ResourceMessages.BasPPT_PresPrm_ChYs
+        If Messager.DisplayPromptDlg(sMsg, ResourceMessages.BasPPT_PresPrm_ObriRa) <> System.Windows.Forms.DialogResult.Yes Then
+            Connection.Init.OfficeUI.Status(ResourceMessages.BasPPT_PresPrm_Canc)
+            Return False
+        End If
+        If objPresentation.Path = "" Then
+            ' Nothing when the dialog is cancelled.
+            sFileName = ShowFileSaveAsDialog(ResourceMessages.BasPPT_PresPrm_Now, "", objPresentation.Name)
+            If sFileName = "" Then
+                Connection.Init.OfficeUI.Status(ResourceMessages.BasPPT_PresPrm_Canc)
+                Return False
+            End If
+        Else
+            sFileName = objPresentation.FullName
+        End If
+        Connection.Init.OfficeUI.Status(ResourceMessages.BasPPT_PresPrm_NowSv & " '" & sFileName & "'...")
+        Try
+            objPresentation.SaveAs(sFileName)
+        Catch ex As Exception
+            Tracing.TraceError("Source File", ResourceMessages.BasPPT_PresPrm_ErrSv & " '" & sFileName & "': " & ex.Message)
+            Messager.ShowError(ResourceMessages.BasPPT_PresPrm_ErrSv & " '" & sFileName & "'." & vbCrLf & vbCrLf & ex.Message, ResourceMessages.BasPPT_PresPrm_ObriRa)
+            Return False
+        End Try
+        Connection.Init.OfficeUI.Status("'" & objPresentation.Name & "' " & ResourceMessages.BasPPT_PresPrm_Sved)
+        Return True
+    End Function
     Public Function IsTargetPresentationOpen(ByVal sTargetFile As String) As Boolean
         Dim objPresentation As PowerPoint.Presentation
         Dim i As Integer

@@ -98,6 +98,9 @@ Property UserCancelled() As Boolean
     End Set
 End Property
 
+' What GetPowerPointVersion returns for PowerPoint 2000 ("9.0").
+Public Const VERSION_PPT2000 As Integer = 9
+
 Public Function GetPowerPointVersion() As Integer
 
     Dim iPowerPointVersion As Integer = 0

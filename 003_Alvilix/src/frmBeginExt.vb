@@ -46,8 +46,6 @@ Public Class frmBeginExt
         End If
 
 
-        Dim frmProgress As New frmProgress
-
         If ValidateFormSelection() = False Then Exit Sub
         ChangeCurrCompressionLevel(CompressLevel1.ComressionLevel)
 
@@ -98,7 +96,7 @@ Public Class frmBeginExt
         ' ShowDialog blocks until the progress window closes; this dialog is hidden meanwhile and
         ' then closed and disposed.
         Me.Hide()
-        frmProgress.ShowDialog()
+        ShowfrmProgress()
         Me.Close()
 
         Me.Dispose()

@@ -105,7 +105,7 @@ Partial Public Class frmOptions
 		End With
 	End Sub
 	
-	Private Sub txtFileSuffix_Change()
+	Private Sub txtFileSuffix_Change() Handles txtFileSuffix.TextChanged
 		Me.UpdateExample()
 	End Sub
 	

@@ -107,7 +107,7 @@ Partial Public Class frmOptionsExt
         End Select
     End Sub
 
-    Private Sub txtFileSuffix_Change()
+    Private Sub txtFileSuffix_Change() Handles txtFileSuffix.TextChanged
         UpdateExample()
     End Sub
 

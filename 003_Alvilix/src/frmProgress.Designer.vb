@@ -1,5 +1,3 @@
-Imports CG.Animation
-
 Partial Public Class frmProgress
     Inherits System.Windows.Forms.Form
 

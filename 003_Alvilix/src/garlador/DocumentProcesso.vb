@@ -7,7 +7,7 @@ Option Compare Binary
 Imports System
 Imports System.IO
 Imports System.Xml.Serialization
-Imports Modus.Application.ModCommon.garlador
+Imports Alvilix.garlador
 Imports System.Drawing.Imaging
 
 #End Region

@@ -43,7 +43,7 @@ Public Class ZipProcessor
         ' Entries are written in source order, each with a cloned header. Directories and empty
         ' files get a header only.
         For lngZipEntry = 0 To ZipFile_.ZipEntryCount - 1
-            ZipEntry_ = ZipFile_.Item(lngZipEntry)
+            ZipEntry_ = ZipFile_.ZipEntry(lngZipEntry)
             If ZipEntry_.IsFile Then
                 Tracing.TraceInformation(Me, ResourceMessages.Zipp_Pros_File() & ":  " & ZipEntry_.Name & " (" & Format(ZipEntry_.Size, "#,##0") & " bytes)")
             ElseIf ZipEntry_.IsDirectory Then
