@@ -130,35 +130,34 @@ Module basPowerPoint
         Dim sMsg As String
         Dim sFileName As String
         If objPresentation.Path <> "" And objPresentation.Saved = MsoTriState.msoTrue Then
-            Tracing.TraceInformation("Source File", "'" & objPresentation.Name & "' " & ResourceMessages.BasPPT_PresPrm_NoChg)
+            Tracing.TraceInformation("Source File", "'" & objPresentation.Name & "': " & ResourceMessages.BasPPT_PresPrm_NoChg)
             Return True
         End If
         If objPresentation.Path = "" Then
-            sMsg = ResourceMessages.BasePPT_PresPrm_NSve
+            sMsg = ResourceMessages.BasPPT_PresPrm_NowSv
         Else
             sMsg = ResourceMessages.BasPPT_PresPrm_SvChg
         End If
-        sMsg = "'" & objPresentation.Name & "' " & sMsg & vbCrLf & vbCrLf & ResourceMessages.BasPPT_PresPrm_ChYs
+        sMsg = "'" & objPresentation.Name & "'" & vbCrLf & sMsg & vbCrLf & vbCrLf & ResourceMessages.BasPPT_PresPrm_ChYs
         If Messager.DisplayPromptDlg(sMsg, ResourceMessages.BasPPT_PresPrm_ObriRa) <> System.Windows.Forms.DialogResult.Yes Then
-            Connection.Init.OfficeUI.Status(ResourceMessages.BasPPT_PresPrm_Canc)
+            Connection.Init.OfficeUI.Status(ResourceMessages.BasePPT_PresPrm_NSve & " " & ResourceMessages.BasPPT_PresPrm_Canc)
             Return False
         End If
         If objPresentation.Path = "" Then
             ' Nothing when the dialog is cancelled.
-            sFileName = ShowFileSaveAsDialog(ResourceMessages.BasPPT_PresPrm_Now, "", objPresentation.Name)
+            sFileName = ShowFileSaveAsDialog(ResourceMessages.BasPPT_PresPrm_NowSv, "", objPresentation.Name)
             If sFileName = "" Then
-                Connection.Init.OfficeUI.Status(ResourceMessages.BasPPT_PresPrm_Canc)
+                Connection.Init.OfficeUI.Status(ResourceMessages.BasePPT_PresPrm_NSve & " " & ResourceMessages.BasPPT_PresPrm_Canc)
                 Return False
             End If
         Else
             sFileName = objPresentation.FullName
         End If
-        Connection.Init.OfficeUI.Status(ResourceMessages.BasPPT_PresPrm_NowSv & " '" & sFileName & "'...")
         Try
             objPresentation.SaveAs(sFileName)
         Catch ex As Exception
-            Tracing.TraceError("Source File", ResourceMessages.BasPPT_PresPrm_ErrSv & " '" & sFileName & "': " & ex.Message)
-            Messager.ShowError(ResourceMessages.BasPPT_PresPrm_ErrSv & " '" & sFileName & "'." & vbCrLf & vbCrLf & ex.Message, ResourceMessages.BasPPT_PresPrm_ObriRa)
+            Tracing.TraceError("Source File", ResourceMessages.BasPPT_PresPrm_ErSv & " '" & sFileName & "': " & ex.Message)
+            Messager.ShowError(ResourceMessages.BasPPT_PresPrm_ErrSv & vbCrLf & "'" & sFileName & "'" & vbCrLf & vbCrLf & ex.Message, ResourceMessages.BasPPT_PresPrm_ObriRa)
             Return False
         End Try
         Connection.Init.OfficeUI.Status("'" & objPresentation.Name & "' " & ResourceMessages.BasPPT_PresPrm_Sved)
