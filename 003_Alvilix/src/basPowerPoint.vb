@@ -121,6 +121,48 @@ Module basPowerPoint
         On Error GoTo 0
         PresentationSaveAs = bRetVal
     End Function
+    ''' <summary>
+    ''' Before compressing: a presentation never saved or with unsaved changes is compressed from
+    ''' its file, so the user is asked to save it now (Save As dialog when it has no file yet).
+    ''' Returns False when the user declines, cancels the Save As dialog or the save fails.
+    ''' </summary>
+    Public Function PresentationPromptUserSave(ByVal objPresentation As PowerPoint.Presentation) As Boolean
+        Dim sMsg As String
+        Dim sFileName As String
+        If objPresentation.Path <> "" And objPresentation.Saved = MsoTriState.msoTrue Then
+            Tracing.TraceInformation("Source File", "'" & objPresentation.Name & "': " & ResourceMessages.BasPPT_PresPrm_NoChg)
+            Return True
+        End If
+        If objPresentation.Path = "" Then
+            sMsg = ResourceMessages.BasPPT_PresPrm_NowSv
+        Else
+            sMsg = ResourceMessages.BasPPT_PresPrm_SvChg
+        End If
+        sMsg = "'" & objPresentation.Name & "'" & vbCrLf & sMsg & vbCrLf & vbCrLf & ResourceMessages.BasPPT_PresPrm_ChYs
+        If Messager.DisplayPromptDlg(sMsg, ResourceMessages.BasPPT_PresPrm_ObriRa) <> System.Windows.Forms.DialogResult.Yes Then
+            Connection.Init.OfficeUI.Status(ResourceMessages.BasePPT_PresPrm_NSve & " " & ResourceMessages.BasPPT_PresPrm_Canc)
+            Return False
+        End If
+        If objPresentation.Path = "" Then
+            ' Nothing when the dialog is cancelled.
+            sFileName = ShowFileSaveAsDialog(ResourceMessages.BasPPT_PresPrm_NowSv, "", objPresentation.Name)
+            If sFileName = "" Then
+                Connection.Init.OfficeUI.Status(ResourceMessages.BasePPT_PresPrm_NSve & " " & ResourceMessages.BasPPT_PresPrm_Canc)
+                Return False
+            End If
+        Else
+            sFileName = objPresentation.FullName
+        End If
+        Try
+            objPresentation.SaveAs(sFileName)
+        Catch ex As Exception
+            Tracing.TraceError("Source File", ResourceMessages.BasPPT_PresPrm_ErSv & " '" & sFileName & "': " & ex.Message)
+            Messager.ShowError(ResourceMessages.BasPPT_PresPrm_ErrSv & vbCrLf & "'" & sFileName & "'" & vbCrLf & vbCrLf & ex.Message, ResourceMessages.BasPPT_PresPrm_ObriRa)
+            Return False
+        End Try
+        Connection.Init.OfficeUI.Status("'" & objPresentation.Name & "' " & ResourceMessages.BasPPT_PresPrm_Sved)
+        Return True
+    End Function
     Public Function IsTargetPresentationOpen(ByVal sTargetFile As String) As Boolean
         Dim objPresentation As PowerPoint.Presentation
         Dim i As Integer

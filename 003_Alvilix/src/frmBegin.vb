@@ -260,9 +260,9 @@ Public Class frmBegin
         If Connection.IsCalledFromAddin = True Then
             If Connection.PowerPointApp.Presentations.Count > 0 Then
                 filePath = CType(Connection.PowerPointApp.ActivePresentation, PowerPoint._Presentation).Path & "\" & CType(Connection.PowerPointApp.ActivePresentation, PowerPoint._Presentation).Name
-                ' Only paths with a drive letter are listed. An unsaved presentation has an empty
-                ' Path, so nothing is added, and btnCompress_Click then reports the empty list.
-                If filePath.IndexOf(":") <> -1 Then
+                ' Only paths with a volume (drive letter, or root off Windows) are listed. An unsaved
+                ' presentation has an empty Path, so nothing is added, and btnCompress_Click then reports the empty list.
+                If filePath.IndexOf(System.IO.Path.VolumeSeparatorChar) <> -1 Then
                     Me.Label6.Text = filePath
                     Me.Label4.Text = CType(Connection.PowerPointApp.ActivePresentation, PowerPoint._Presentation).Path
                     Me.ListBox1.Items.Clear()

@@ -46,8 +46,6 @@ Public Class frmBeginExt
         End If
 
 
-        Dim frmProgress As New frmProgress
-
         If ValidateFormSelection() = False Then Exit Sub
         ChangeCurrCompressionLevel(CompressLevel1.ComressionLevel)
 
@@ -98,7 +96,7 @@ Public Class frmBeginExt
         ' ShowDialog blocks until the progress window closes; this dialog is hidden meanwhile and
         ' then closed and disposed.
         Me.Hide()
-        frmProgress.ShowDialog()
+        ShowfrmProgress()
         Me.Close()
 
         Me.Dispose()
@@ -297,10 +295,10 @@ Public Class frmBeginExt
         If Connection.IsCalledFromAddin = True Then
             If Connection.PowerPointApp.Presentations.Count > 0 Then
                 filePath = CType(Connection.PowerPointApp.ActivePresentation, PowerPoint.Presentation).Path & "\" & CType(Connection.PowerPointApp.ActivePresentation, PowerPoint.Presentation).Name
-                ' Only a path with a drive colon is previewed. An unsaved presentation has an
+                ' Only a path with a volume (drive colon, or root off Windows) is previewed. An unsaved presentation has an
                 ' empty Path, so filePath is just "\Name" and the list stays empty, which
                 ' btnCompress_Click then rejects.
-                If filePath.IndexOf(":") <> -1 Then
+                If filePath.IndexOf(System.IO.Path.VolumeSeparatorChar) <> -1 Then
                     Me.Label6.Text = filePath
                     Me.Label4.Text = CType(Connection.PowerPointApp.ActivePresentation, PowerPoint.Presentation).Path
                     Me.ListBox1.Items.Clear()
