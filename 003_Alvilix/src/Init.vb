@@ -80,6 +80,9 @@ Public Class Init
                 Events.UnRegisterEventsOutlook()
         End Select
 
+        'End the Crypkey session that Start opened
+        ckLic.CkEndCrypkey()
+
         ' Once these are cleared, a later Terminate on this instance throws, and a later Start
         ' only reports an error.
         Me.OfficeUI = Nothing
