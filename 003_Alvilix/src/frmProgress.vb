@@ -103,7 +103,7 @@ Public Class frmProgress
         ' tracing to file
         ' log the file to location of application file
         Dim ObriRaLogFile As String = System.Reflection.Assembly.GetExecutingAssembly.Location
-        ObriRaLogFile = ObriRaLogFile.Substring(0, ObriRaLogFile.LastIndexOf("\")) + "\ObriRaLog.txt"
+        ObriRaLogFile = ObriRaLogFile.Substring(0, ObriRaLogFile.LastIndexOf(System.IO.Path.DirectorySeparatorChar)) + "\ObriRaLog.txt"
         Dim fl As New IO.FileInfo(ObriRaLogFile)
         ' File tracing is turned on only if ObriRaLog.txt already exists next to the
         ' executable. It is never created here, so deleting the file turns file logging off.

@@ -80,7 +80,7 @@ Partial Public Class frmProgressExt
 
 		Dim sFileLogName As String
 		sFileLogName = System.Reflection.Assembly.GetExecutingAssembly.Location
-		sFileLogName = sFileLogName.Substring(0, sFileLogName.LastIndexOf("\"))
+		sFileLogName = sFileLogName.Substring(0, sFileLogName.LastIndexOf(System.IO.Path.DirectorySeparatorChar))
 		sFileLogName = sFileLogName & "\ObriRaLog.txt"
 		' Logging to a file happens only when ObriRaLog.txt already exists beside the
 		' executable; it is never created here.

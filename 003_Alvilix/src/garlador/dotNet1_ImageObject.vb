@@ -257,9 +257,7 @@ Public Class dotNet1_ImageObject
         ' adjustment.
         Graphics.DrawImage( _
             Bitmap_, _
-            New System.Drawing.Rectangle(0, 0, Width_in, Height_in), _
-            New System.Drawing.Rectangle(0, 0, Bitmap_.Width, Bitmap_.Height), _
-            Drawing.GraphicsUnit.Pixel)
+            New System.Drawing.Rectangle(0, 0, Width_in, Height_in))
 
         Graphics.Dispose()
         ' Bitmap_ is swapped only after drawing completes.
