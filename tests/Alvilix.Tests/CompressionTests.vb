@@ -30,6 +30,7 @@ Public Class CompressionTests
     Private ReadOnly Shown As New List(Of String)
     Private ReadOnly Progress As New List(Of Form)
     Private Summary As String()
+    Private Thumbnail As Image
     Private ReadOnly Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
 
     Public Sub New(ByVal fixture As SettingsFileFixture)
@@ -113,7 +114,8 @@ Public Class CompressionTests
     ''' tick: tips are closed, messages closed (their text kept), questions answered Yes, folder dialogs
     ''' given the next folder of Folders, frmBegin given its next step, and frmProgress cancelled once it
     ''' has listed its first presentation if CancelProgress, else closed with OK once done (its summary
-    ''' kept). A run that takes more than half a minute has its windows closed and fails.
+    ''' and the slide picture it shows kept). A run still open after half a minute has its windows
+    ''' closed and fails.
     ''' </summary>
     Private Sub Compress()
         Dim busy, late As Boolean
@@ -150,6 +152,7 @@ Public Class CompressionTests
                     If Find(top, "btnCompress").Enabled Then
                         Summary = {Find(top, "lbl11").Text, Find(top, "lbl12").Text, Find(top, "lbl13").Text, Find(top, "lbl14").Text, Find(top, "lbl5").Text,
                                    String.Join(" ", CType(Find(top, "lstTarget"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(0).Text.Trim() & ":" & i.SubItems(1).Text))}
+                        Thumbnail = CType(Find(top, "LeadCompress"), PictureBox).Image
                         act = Sub() Click(Find(top, "btnCompress"))
                     ElseIf CancelProgress AndAlso listed > 0 AndAlso Find(top, "btnCancel").Enabled Then
                         CancelProgress = False
@@ -215,6 +218,11 @@ Public Class CompressionTests
         WritePrivateProfileString(section, key, value, Settings.IniFile)
     End Sub
 
+    ''' <summary>The animations of a presentation file: each effect's sequence and shape.</summary>
+    Private Shared Function Effects(ByVal file As String) As IEnumerable(Of String)
+        Return XDocument.Load(file).Root.Descendants("effect").Select(Function(e) e.Parent.Name.LocalName & ":" & CStr(e.Attribute("shape")))
+    End Function
+
     Private Shared Function Bytes(ByVal pictures As List(Of String())) As Integer
         Return pictures.Sum(Function(p) CInt(p(5)))
     End Function
@@ -236,10 +244,12 @@ Public Class CompressionTests
         Dim target As String = Path.Combine(Work, "Deck" & Suffix & ".ppt")
         Dim before As List(Of String()) = Pictures(source), after As List(Of String()) = Pictures(target)
         Assert.Equal(Boxes(before), Boxes(after))
+        Assert.Equal({"main:Picture 2", "interactive:Picture 3"}, Effects(target))
         ' The shipped profile (high) takes the masters too: the logo on the slide master is smaller.
         Assert.True(CInt(after(0)(5)) < CInt(before(0)(5)))
         Assert.True(Bytes(after) < Bytes(before))
         Assert.IsType(Of frmProgress)(Assert.Single(Progress))
+        Assert.NotNull(Thumbnail)
         Assert.Equal("1", Summary(0))
         Assert.Equal("Y:Deck" & Suffix & ".ppt", Summary(5))
         ' The compressed copy stays open in PowerPoint.
