@@ -158,9 +158,8 @@ Public Class CompressionTests
                         CancelProgress = False
                         act = Sub() Click(Find(top, "btnCancel"))
                     End If
-                ElseIf top.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance) IsNot Nothing Then
-                    Dim dialog As FolderBrowserDialog = top.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(top)
-                    dialog.SelectedPath = Folders.Dequeue()
+                ElseIf FolderDialogOf(top) IsNot Nothing Then
+                    FolderDialogOf(top).SelectedPath = Folders.Dequeue()
                     act = AddressOf top.AcceptButton.PerformClick
                 End If
                 If act Is Nothing Then Exit Sub

@@ -72,7 +72,7 @@ Public Class CrypKeyLicensingTests
                         shown.Add(CStr(field.GetValue(dialog)))
                         dialog.Close()
                     Else
-                        Dim fbd As FolderBrowserDialog = dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+                        Dim fbd As FolderBrowserDialog = FolderDialogOf(dialog)
                         fbd.SelectedPath = folder
                         dialog.AcceptButton.PerformClick()
                     End If

@@ -1,0 +1,13 @@
+Imports System.Reflection
+
+''' <summary>What the tests that answer modal dialogs share.</summary>
+Friend Module Dialogs
+
+    ''' <summary>The folder dialog a form is showing for, or Nothing: Mono keeps it in the form's owner field.</summary>
+    Function FolderDialogOf(ByVal form As Form) As FolderBrowserDialog
+        Dim owner As FieldInfo = form.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If owner Is Nothing Then Return Nothing
+        Return TryCast(owner.GetValue(form), FolderBrowserDialog)
+    End Function
+
+End Module
