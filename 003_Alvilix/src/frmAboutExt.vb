@@ -71,7 +71,8 @@ Public Class frmAboutExt
     End Sub
 
     Private Sub btnActivate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnActivate.Click
-
+        Dim LicForm As New CrypKeyLicensing.frmLicensing()
+        LicForm.ShowDialog()
     End Sub
 
     Private Sub btnLicense_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLicense.Click

@@ -178,6 +178,8 @@ Partial Public Class frmOptions
             ElseIf Me.rdCustom.Checked Then
                 'call the owner draw treeview object
                 'and call the save Custom method
+                ' The choices go into the custom profile, the one INIWrite stores.
+                ChangeCurrCompressionLevel(OPTION_BUTTONS.OptCustom)
                 Me.ListOption1.SaveSettings()
                 
                 ' A track bar value below 1 is raised to 1, so 0 is never stored. Load treats 0 as

@@ -171,6 +171,8 @@ Partial Public Class frmOptionsExt
             ElseIf rdCustom.Checked Then
 
 
+                ' The choices go into the custom profile, the one INIWrite stores.
+                Call ChangeCurrCompressionLevel(OPTION_BUTTONS.OptCustom)
                 Call ListOption1.SaveSettings()
 
                 standardCompression = TrackBar1.Value
