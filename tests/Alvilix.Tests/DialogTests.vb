@@ -170,7 +170,7 @@ Public Class DialogTests
                 Sub(f)
                     If f.GetType().Name.StartsWith("frmProgress") Then
                         progress = f.Name
-                        f.Close()
+                        If Find(Of Control)(f, "btnCompress").Enabled Then Click(f, "btnCompress")
                     Else
                         Dim level As CompressLevel = Find(Of CompressLevel)(f, "CompressLevel1")
                         shown = level.ComressionLevel
