@@ -4,50 +4,14 @@ Imports CrypKeyLicensing
 
 ''' <summary>
 ''' The CrypKey licence screens and CkLicense over the engine stand-in, which starts but holds and
-''' grants no licence. The add-in fills Messages at start; here the tests fill the texts the
-''' screens read.
+''' grants no licence, with the Messages texts filled as the add-in fills them at start.
 ''' </summary>
 Public Class CrypKeyLicensingTests
 
     Private ReadOnly folder As String = Path.GetTempPath()
 
     Shared Sub New()
-        Messages.ReleaseVersion = "1.0.0"
-        Messages.Cmn_ToPurchase_SN = "To purchase a serial number"
-        Messages.Cmn_ClikeHere = "Click here"
-        Messages.Cmn_ActivateNow = "Activate now"
-        Messages.Cmn_Exit = "Exit"
-        Messages.Cmn_ToContinue = "To continue, activate."
-        Messages.FrmWC_Text = "Welcome"
-        Messages.FrmWC_Welcome = "Welcome"
-        Messages.FrmWC_ToActivate_Now = "Activate now with your serial number."
-        Messages.FrmWC_Enjoy_FreeTrial = "Or try it free."
-        Messages.FrmWC_FreeTrial = "Free trial"
-        Messages.FrmFT_Text = "Free trial"
-        Messages.FrmFT_FreeTrial_Expired = "Your free trial has expired."
-        Messages.FrmLE_Text = "Licence"
-        Messages.FrmLE_License_Expired = "Your licence has expired."
-        Messages.FrmLic_Text = "Licensing"
-        Messages.FrmLic_Automatic_Reg = "Automatic registration"
-        Messages.FrmLic_Automatic = "Automatic"
-        Messages.FrmLic_Activate_Automatically = "Activate over the Internet."
-        Messages.FrmLic_Manual_Reg = "Manual registration"
-        Messages.FrmLic_SiteCode = "Site code:"
-        Messages.FrmLic_SiteKey = "Site key:"
-        Messages.FrmLic_Copy_Clipboard = "Copy to clipboard"
-        Messages.FrmLic_Activate_ObriRa = "Activate"
-        Messages.FrmLic_Transfer_License = "Transfer licence"
-        Messages.FrmLic_Transfer_In = "Transfer in"
-        Messages.FrmLic_Transfer_Out = "Transfer out"
-        Messages.FrmLic_Transfer_This = "Transfer the licence from this computer"
-        Messages.FrmLic_Transfer_Another = "Transfer the licence from another computer"
-        Messages.FrmLic_Reg_Trans = "Register a transfer on a folder"
-        Messages.FrmLic_Reg_Trans_Text = "Register transfer"
-        Messages.FrmLic_Help = "Help"
-        Messages.FrmLic_Close = "Close"
-        Messages.FrmLic_Trans_License = "Transferring with "
-        Messages.FrmLic_Lic_Error = "Licence error: "
-        Messages.Wiz_SLNo_Invalid = "Serial number invalid."
+        Alvilix.ResourceMessages.SetCrypkeyStrings()
     End Sub
 
     Public Sub New()
@@ -117,10 +81,11 @@ Public Class CrypKeyLicensingTests
     <Fact>
     Public Sub WelcomeShowsItsTexts()
         Dim form As frmWelcome = Opened(Of frmWelcome)()
-        Assert.Equal("Welcome", form.Text)
-        Assert.Equal("Activate now with your serial number.", form.lblToActivate.Text)
-        Assert.Equal("Free trial", form.btnFreeTrial.Text)
-        Assert.Equal("Activate now", form.btnActivate.Text)
+        Assert.Equal(Messages.FrmWC_Text, form.Text)
+        Assert.NotEmpty(form.lblToActivate.Text)
+        Assert.Equal(Messages.FrmWC_ToActivate_Now, form.lblToActivate.Text)
+        Assert.Equal(Messages.FrmWC_FreeTrial, form.btnFreeTrial.Text)
+        Assert.Equal(Messages.Cmn_ActivateNow, form.btnActivate.Text)
         form.Close()
     End Sub
 
@@ -143,7 +108,7 @@ Public Class CrypKeyLicensingTests
         form.Show()
         Application.DoEvents()
         Dim activate As Button = form.Controls("btnActivate")
-        Assert.Equal({"Serial number invalid."}, Answering(AddressOf activate.PerformClick))
+        Assert.Equal({Messages.Wiz_SLNo_Invalid}, Answering(AddressOf activate.PerformClick))
         Assert.False(form.IsDisposed)
         Assert.NotEqual(0, New CkLicense().CkGetAuthorization())
         form.Close()
@@ -164,21 +129,21 @@ Public Class CrypKeyLicensingTests
     <Fact>
     Public Sub FreeTrialAndExpiredShowTheirTexts()
         Dim trial As frmFreeTrial = Opened(Of frmFreeTrial)()
-        Assert.Equal("Free trial", trial.Text)
-        Assert.Equal("Your free trial has expired.", trial.lblTrialExp.Text)
-        Assert.Equal("To continue, activate.", trial.lblToCont.Text)
+        Assert.Equal(Messages.FrmFT_Text, trial.Text)
+        Assert.Equal(Messages.FrmFT_FreeTrial_Expired, trial.lblTrialExp.Text)
+        Assert.Equal(Messages.Cmn_ToContinue, trial.lblToCont.Text)
         trial.Close()
         Dim expired As frmLicenseExpired = Opened(Of frmLicenseExpired)()
-        Assert.Equal("Licence", expired.Text)
-        Assert.Equal("Your licence has expired.", expired.lblLicExp.Text)
-        Assert.Equal("Exit", expired.btnExit.Text)
+        Assert.Equal(Messages.FrmLE_Text, expired.Text)
+        Assert.Equal(Messages.FrmLE_License_Expired, expired.lblLicExp.Text)
+        Assert.Equal(Messages.Cmn_Exit, expired.btnExit.Text)
         expired.Close()
     End Sub
 
     <Fact>
     Public Sub LicensingShowsTheSiteCode()
         Dim form As frmLicensing = Opened(Of frmLicensing)()
-        Assert.Equal("Licensing", form.Text)
+        Assert.Equal(Messages.FrmLic_Text, form.Text)
         Assert.Matches("^[0-9A-F]{4}( [0-9A-F]{4}){3}$", form.lblSiteCode.Text)
         Assert.Equal(ck.GetSiteCode2(), form.lblSiteCode.Text)
         form.Close()
@@ -224,8 +189,8 @@ Public Class CrypKeyLicensingTests
         Dim transfer As Button = form.Controls.Find(button, True)(0)
         Dim shown As List(Of String) = Answering(AddressOf transfer.PerformClick)
         Assert.Equal(2, shown.Count)
-        Assert.Equal("Transferring with " & folder, shown(0))
-        Assert.StartsWith("Licence error: CrypKey error ", shown(1))
+        Assert.Equal(Messages.FrmLic_Trans_License & folder, shown(0))
+        Assert.StartsWith(Messages.FrmLic_Lic_Error & "CrypKey error ", shown(1))
         Assert.EndsWith("transfer refused", shown(1))
         Assert.False(form.IsDisposed)
         form.Close()
