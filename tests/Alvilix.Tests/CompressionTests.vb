@@ -182,11 +182,6 @@ Public Class CompressionTests
         Return form.Controls.Find(name, True)(0)
     End Function
 
-    ''' <summary>A click on a control, such as the dialogs' picture buttons.</summary>
-    Private Shared Sub Click(ByVal target As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
-    End Sub
-
     Private Sub PressCompress()
         BeginSteps.Enqueue(Sub(f) Click(Find(f, "btnCompress")))
     End Sub

@@ -86,8 +86,7 @@ Public Class DialogTests
 
     ''' <summary>A click on a button, or on a PictureHoverButton, which raises Click itself.</summary>
     Private Shared Sub Click(ByVal form As Control, ByVal name As String)
-        Dim target As Control = Find(Of Control)(form, name)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+        Dialogs.Click(Find(Of Control)(form, name))
     End Sub
 
     ''' <summary>A mouse click on the row of the options tree that carries text.</summary>

@@ -10,4 +10,9 @@ Friend Module Dialogs
         Return TryCast(owner.GetValue(form), FolderBrowserDialog)
     End Function
 
+    ''' <summary>A click on a control, such as the dialogs' picture buttons, which raise Click themselves.</summary>
+    Sub Click(ByVal target As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+    End Sub
+
 End Module
