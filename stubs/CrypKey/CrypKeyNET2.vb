@@ -1,7 +1,7 @@
 ' Stand-in for CrypKey.CrypKeyNET2, the CrypKey licence engine that 002_CrypKeyLicensing calls.
-' It starts, but holds no licence and grants none: authorization, free trial, site key and
-' transfers all refuse with codes of its own, and ExplainErr/ExplainErr2 compose their text from
-' the code they are given. The site code is computed from this machine and user.
+' It starts, but holds no licence and grants none: authorization, licence questions, free trial,
+' site key and transfers all refuse with codes of its own, and ExplainErr/ExplainErr2 compose
+' their text from the code they are given. The site code is computed from this machine and user.
 Imports System.Security.Cryptography
 Imports System.Text
 Imports System.Text.RegularExpressions
@@ -50,9 +50,9 @@ Namespace CrypKey
             Return Refuse(Refusal.NoLicenceHeld)
         End Function
 
-        ' No licence is held, so there is no restriction to report.
+        ' No licence is held, so every question about one is refused like the other calls.
         Public Function Get1RestInfo(ByVal which As CKWhichEnum) As Integer
-            Return 0
+            Return Refuse(Refusal.NoLicenceHeld)
         End Function
 
         Public Function ReadyToTryDays(ByVal nLevel As Integer, ByVal nDays As Integer, ByVal nVersion As Integer, ByVal nCopies As Integer) As Integer

@@ -292,13 +292,7 @@ Public Class DialogTests
                     End If
                 End Sub)
 
-        Dim licence As String
-        Select Case ckLic.CKLicenseType
-            Case 0 : licence = ResourceMessages.FrmAbout_Lic_Full
-            Case 1 : licence = ResourceMessages.FrmAbout_Lic_LimitDays
-            Case Else : licence = ResourceMessages.FrmAbout_Lic_LimitRuns
-        End Select
-        Assert.Equal(If(culture = "en-US", "FrmAbout", "frmAboutExt") & "|" & ReleaseVersion & "|" & licence, shown)
+        Assert.Equal(If(culture = "en-US", "FrmAbout", "frmAboutExt") & "|" & ReleaseVersion & "|" & ResourceMessages.FrmAbout_Lic_LimitRuns, shown)
         Assert.True(licensing)
     End Sub
 
