@@ -52,7 +52,11 @@ Public Class CrypKeyLicensingTests
     End Function
 
     Private Function Opened(Of T As {Form, New})() As T
-        Dim form As New T
+        Return CType(Opened(GetType(T)), T)
+    End Function
+
+    Private Function Opened(ByVal formType As Type) As Form
+        Dim form As Form = Activator.CreateInstance(formType)
         form.Show()
         Application.DoEvents()
         Return form
@@ -104,9 +108,7 @@ Public Class CrypKeyLicensingTests
     <InlineData(GetType(frmFreeTrial))>
     <InlineData(GetType(frmLicenseExpired))>
     Public Sub ActivateGoesThroughTheWizardAndEndsRefused(ByVal formType As Type)
-        Dim form As Form = Activator.CreateInstance(formType)
-        form.Show()
-        Application.DoEvents()
+        Dim form As Form = Opened(formType)
         Dim activate As Button = form.Controls("btnActivate")
         Assert.Equal({Messages.Wiz_SLNo_Invalid}, Answering(AddressOf activate.PerformClick))
         Assert.False(form.IsDisposed)
@@ -119,9 +121,7 @@ Public Class CrypKeyLicensingTests
     <InlineData(GetType(frmFreeTrial))>
     <InlineData(GetType(frmLicenseExpired))>
     Public Sub ExitCloses(ByVal formType As Type)
-        Dim form As Form = Activator.CreateInstance(formType)
-        form.Show()
-        Application.DoEvents()
+        Dim form As Form = Opened(formType)
         CType(form.Controls("btnExit"), Button).PerformClick()
         Assert.True(form.IsDisposed)
     End Sub
