@@ -7,7 +7,7 @@ Module Actions
 
     Friend Sub CompressAndSaveAs()
 
-        ' All exceptions are swallowed, so a failing dialog leaves no message.
+        ' Any exception is shown in a message box and the cursor is reset.
         Try
             ' This gate is shared by all four actions. With licensing on, a CkGetAuthorization
             ' result of 0 runs the command. A result of -10 offers the free trial if
@@ -62,7 +62,8 @@ Module Actions
             
             
         Catch ex As Exception
-
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -114,14 +115,15 @@ Module Actions
 
 
         Catch ex As Exception
-
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            MsgBox(ex.Message)
         End Try
 
     End Sub
 
     ''' <summary>
     ''' objButton must be a CommandBarButton carrying one of the Tags below. A null button or a
-    ''' failed cast is swallowed by the Catch.
+    ''' failed cast is reported by the Catch.
     ''' </summary>
     Friend Sub Help(ByRef objButton As Microsoft.Office.Core.CommandBarButton)
 
@@ -176,7 +178,7 @@ Module Actions
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -216,7 +218,7 @@ Module Actions
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub
