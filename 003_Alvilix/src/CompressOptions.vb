@@ -4,16 +4,18 @@ Option Explicit On
 Public Class CompressOptions
 
     ''' <summary>
-    ''' Ticks live only in the node image index, not in TreeNode.Checked, so selecting a child flips
+    ''' Ticks live only in the node image index, not in TreeNode.Checked, so clicking a child flips
     ''' its image between the two tick images. Root nodes have no Parent and keep their group icon.
     ''' </summary>
     Private Sub treeOptions_BeforeSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles treeOptions.BeforeSelect
-        If (Not (e.Node.Parent Is Nothing)) Then
+        If (Not (e.Node.Parent Is Nothing)) AndAlso e.Action = TreeViewAction.ByMouse Then
             If (e.Node.ImageIndex = c_imgCheckFalse) Then
                 e.Node.ImageIndex = c_imgCheckTrue
             Else
                 e.Node.ImageIndex = c_imgCheckFalse
             End If
+            e.Node.SelectedImageIndex = e.Node.ImageIndex
+            e.Cancel = True
         End If
     End Sub
 
@@ -69,6 +71,7 @@ Public Class CompressOptions
         'add parent nodes
         RootNode = treeOptions.Nodes.Add("Image Optimisations")
         RootNode.ImageIndex = c_imgPicture
+        RootNode.SelectedImageIndex = c_imgPicture
 
         'add the child nodes
         AddCheckedNode(treeOptions, "Compress Images on Master Slide", True, RootNode)
@@ -78,6 +81,7 @@ Public Class CompressOptions
         'add the parent of these nodes
         RootNode = treeOptions.Nodes.Add("Slide Optimisations")
         RootNode.ImageIndex = c_imgLightning
+        RootNode.SelectedImageIndex = c_imgLightning
 
         AddCheckedNode(treeOptions, "Optimise OLE Embedded Objects", True, RootNode)
         AddCheckedNode(treeOptions, "Delete Empty TextBoxes and AutoShapes", True, RootNode)
@@ -104,6 +108,7 @@ Public Class CompressOptions
         Else
             nd.ImageIndex = c_imgCheckFalse
         End If
+        nd.SelectedImageIndex = nd.ImageIndex
 
     End Sub
 
