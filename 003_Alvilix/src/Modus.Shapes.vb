@@ -444,6 +444,7 @@ ShapeExport_Exit:
         PowerPointSlide.Export(NewFileFullPath_in, sFormat, CInt(shape_In.Width), CInt(shape_In.Height))
 
         PowerPointPresentationNew.Close()
+        PowerPointPresentationNew = Nothing
 
         If Dir(NewFileFullPath_in) <> "" Then
             ShapeExportImage97_2000 = True
@@ -455,6 +456,7 @@ ShapeExport_Exit:
         If Err.Number Then
             Tracing.TraceInformation(Me, ResourceMessages.MdsShps_ShEx97_2k_Tr & " #" & Err.Number & ": " & Err.Description)
         End If
+        If PowerPointPresentationNew IsNot Nothing Then PowerPointPresentationNew.Close()
         Return bTemp
     End Function
 
@@ -476,13 +478,16 @@ ShapeExport_Exit:
                 GoTo LoadImageFile_Exit
             End If
             DirVeiw = Me.ExportEmfShape(shape_In, sExportedFile)
+            sFile = sExportedFile
+            bTemp = System.IO.File.Exists(sExportedFile)
             System.Windows.Forms.Application.DoEvents()
         Catch ex As Exception
-            ErrorOccured = False
+            ErrorOccured = True
+            bTemp = False
         End Try
 
 LoadImageFile_Exit:
-        Return ErrorOccured
+        Return bTemp
     End Function
 
     ''' <summary>
@@ -592,7 +597,7 @@ LoadImageFile_Exit:
                 ImageObject = ImageObject.CreateImageObject
                 If ImageObject.Load(sFileLoaded) = False Then
                     Tracing.TraceWarning(Me, ResourceMessages.MdsShps_PrcShp_TrWL)
-                    Exit Sub
+                    GoTo Process_Exit
                 End If
                 ' resize the image
                 If Not objCurrStandardCompression.CompressionType = 3 Then
@@ -602,7 +607,7 @@ LoadImageFile_Exit:
                         ImageRange = objCurrStandardCompression.ResizeFactor(shape_In)
                         If Not ImageObject.Resize(CInt(ImageObject.Width * ImageRange), CInt(ImageObject.Height * ImageRange)) Then
                             Tracing.TraceWarning(Me, ResourceMessages.MdsShps_PrcShp_TWOS)
-                            Exit Sub
+                            GoTo Process_Exit
                         End If
                     End If
                 End If
@@ -1118,7 +1123,8 @@ Load_Image_Exit:
             End If
             PowerPointPresentationNew.Close()
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.ToString)
+            Tracing.TraceError(Me, ex.ToString)
+            If PowerPointPresentationNew IsNot Nothing Then PowerPointPresentationNew.Close()
         End Try
 
         Return OutputFileDirectory
