@@ -202,15 +202,14 @@ Public Class OfficeUI
             cbarMenu.Visible = True
 
 
-            ' If no popup with Id 30002 is found, popMen is Nothing, FindExistingMenu returns
-            ' False, and the Add below throws. Create then ends before the title menu and toolbars
-            ' are built.
+            ' If no popup with Id 30002 is found, popMen is Nothing and the File-menu item is
+            ' skipped; the title menu and toolbars are still built.
             popMen = CType(cbarMenu.FindControl(MsoControlType.msoControlPopup,
                              30002), CommandBarPopup)
 
             ' The tag check keeps a second Create from adding another copy of this item. Remove
             ' deletes it only for Word, so in PowerPoint it survives between runs.
-            If Not FindExistingMenu(popMen) Then
+            If popMen IsNot Nothing AndAlso Not FindExistingMenu(popMen) Then
                 '' -----------------------------------------------------------
                 '' First try to find the popup Map File in the File menu
                 '' -----------------------------------------------------------
@@ -373,7 +372,9 @@ Public Class OfficeUI
 
 
         Catch ex As Exception
-
+            Messager.ShowError(ex.Message, gsAppTitle)
+        Finally
+            frm.Dispose()
         End Try
 
     End Sub
@@ -389,8 +390,8 @@ Public Class OfficeUI
         Dim popMen As CommandBarPopup
 
 
-        ' Any step that throws ends Remove at that point, so the later deletes and INIWrite run
-        ' only if every earlier control was found.
+        ' Apart from the File-menu item, any step that throws ends Remove at that point, so the
+        ' later deletes and INIWrite run only if every earlier control was found.
         Try
             'Pasos que se siguen dependiendo del tipo de Aplicación Office
             Select Case OfficeApplicationType
@@ -405,8 +406,11 @@ Public Class OfficeUI
 
                     ' Controls() looks the item up by caption, so these resources must yield the
                     ' same text as the caption given in Create. If nothing matches, the indexer
-                    ' throws and the rest of Remove is skipped.
-                    popMen.Controls(ResourceMessages.OffUI_Rem_MnuFCnt & " " & gsAppTitle & " " & ResourceMessages.OffUI_Rem_MnuFCmp).Delete(True)
+                    ' throws and only this delete is skipped.
+                    Try
+                        popMen.Controls(ResourceMessages.OffUI_Rem_MnuFCnt & " " & gsAppTitle & " " & ResourceMessages.OffUI_Rem_MnuFCmp).Delete(True)
+                    Catch ex As Exception
+                    End Try
 
                 Case Is = OFFICEAPPTYPE.OFFAPPTYPE_PPT
                     colCBars = CType(Connection.PowerPointApp, PowerPoint._Application).CommandBars
