@@ -36,7 +36,7 @@ Imports Microsoft.Win32
     ''' <summary>
     ''' Registers the assembly for COM and copies a settings file naming the install folder into
     ''' every PowerPoint folder listed under the Office registry key. It then removes leftover files
-    ''' and runs SETUPEX.exe. Any exception calls Rollback and is not rethrown.
+    ''' and runs SETUPEX.exe. Any exception calls Rollback and is rethrown.
     ''' </summary>
     Public Overrides Sub Install(ByVal stateSaver As System.Collections.IDictionary)
         Try
@@ -76,7 +76,7 @@ Imports Microsoft.Win32
                             If Not PPTKey Is Nothing Then
 
                                 Dim Path As String
-                                Path = PPTKey.GetValue("Path", 0.0)
+                                Path = CStr(PPTKey.GetValue("Path", String.Empty))
 
                                 ' The codec path is the folder holding this assembly. The leading
                                 ' space written before it is part of the stored value.
@@ -100,9 +100,11 @@ Imports Microsoft.Win32
 
             ' These deletes run only after the loop, so every PowerPoint version gets its copy
             ' before the source file is removed.
-            File.Delete(CodecsStr & "\ModusAddin.INI")
-            File.Delete(CodecsStr & "\ObriRaLog.txt")
-            File.Delete(CodecsStr & "\Banner4Installer.bmp")
+            If Not String.IsNullOrEmpty(CodecsStr) Then
+                File.Delete(CodecsStr & "\ModusAddin.INI")
+                File.Delete(CodecsStr & "\ObriRaLog.txt")
+                File.Delete(CodecsStr & "\Banner4Installer.bmp")
+            End If
 
 
             Dim strName As String
@@ -113,9 +115,11 @@ Imports Microsoft.Win32
             Process.Start()
             ' Install does not return until SETUPEX.exe has exited.
             Process.WaitForExit()
+            Process.Dispose()
 
         Catch ex As Exception
             Rollback(stateSaver)
+            Throw
         End Try
 
 
@@ -139,34 +143,36 @@ Imports Microsoft.Win32
             'Here you should include your un-install code
             Dim objKey As RegistryKey
             objKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Office")
-            lNum = objKey.SubKeyCount
-            For i = 0 To lNum - 1
-                If IsNumeric(CStr(objKey.GetSubKeyNames.GetValue(i))) = True Then
-                    Dim Vers As Object = objKey.GetSubKeyNames.GetValue(i)
-                    Dim nKey As Microsoft.Win32.RegistryKey
-                    nKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Office\" & Vers)
-                    Dim sLen As Integer
-                    Dim s As Integer
-                    sLen = nKey.SubKeyCount
-                    For s = 0 To sLen - 1
-                        If nKey.GetSubKeyNames.GetValue(s) = "PowerPoint" Then
-                            Dim PPTKey As Microsoft.Win32.RegistryKey
-                            PPTKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Office\" & Vers & "\PowerPoint\InstallRoot")
-                            If Not PPTKey Is Nothing Then
-                                Dim Path As String
-                                Path = PPTKey.GetValue("Path", 0.0)
-                                If Not Path Is Nothing AndAlso Path.Length > 0 Then
-                                    File.Delete(Path & "ModusAddin.INI")
+            If Not objKey Is Nothing Then
+                lNum = objKey.SubKeyCount
+                For i = 0 To lNum - 1
+                    If IsNumeric(CStr(objKey.GetSubKeyNames.GetValue(i))) = True Then
+                        Dim Vers As Object = objKey.GetSubKeyNames.GetValue(i)
+                        Dim nKey As Microsoft.Win32.RegistryKey
+                        nKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Office\" & Vers)
+                        Dim sLen As Integer
+                        Dim s As Integer
+                        sLen = nKey.SubKeyCount
+                        For s = 0 To sLen - 1
+                            If nKey.GetSubKeyNames.GetValue(s) = "PowerPoint" Then
+                                Dim PPTKey As Microsoft.Win32.RegistryKey
+                                PPTKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Office\" & Vers & "\PowerPoint\InstallRoot")
+                                If Not PPTKey Is Nothing Then
+                                    Dim Path As String
+                                    Path = CStr(PPTKey.GetValue("Path", String.Empty))
+                                    If Not Path Is Nothing AndAlso Path.Length > 0 Then
+                                        File.Delete(Path & "ModusAddin.INI")
+                                    End If
+                                    PPTKey.Close()
                                 End If
-                                PPTKey.Close()
                             End If
-                        End If
-                    Next
-                    nKey.Close()
-                End If
+                        Next
+                        nKey.Close()
+                    End If
 
-            Next
-            objKey.Close()
+                Next
+                objKey.Close()
+            End If
 
 
             Dim regInstaller As New RegistrationServices
