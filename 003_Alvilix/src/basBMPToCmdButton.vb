@@ -50,6 +50,8 @@ Module basBMPToCmdButton
       ''' </summary>
       Private Declare Function GetDIBits Lib "GDI32" (ByVal aHDC As Integer, ByVal hBitmap As Integer, ByVal nStartScan As Integer, ByVal nNumScans As Integer, ByRef lpBits As Integer, ByRef lpBI As Integer, ByVal wUsage As Integer) As Integer
 
+      Private Declare Function GetDIBits Lib "GDI32" (ByVal aHDC As Integer, ByVal hBitmap As Integer, ByVal nStartScan As Integer, ByVal nNumScans As Integer, ByVal lpBits() As Byte, ByVal lpBI() As Byte, ByVal wUsage As Integer) As Integer
+
       Private Declare Function SetTextColor Lib "GDI32" (ByVal hDC As Integer, ByVal crColor As Integer) As Integer
       Private Declare Function BitBlt Lib "GDI32" (ByVal hDestDC As Integer, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As Integer, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Integer
 
@@ -74,6 +76,7 @@ Module basBMPToCmdButton
       Public Declare Function OpenClipboard Lib "user32" (ByVal hWnd As Integer) As Integer
       Public Declare Function CloseClipboard Lib "user32" () As Integer
       Public Declare Function RegisterClipboardFormat Lib "user32" (ByVal wFormat As Integer) As Integer
+      Private Declare Function RegisterClipboardFormat Lib "user32" (ByVal lpString As String) As Integer
       Public Declare Function GetClipboardData Lib "user32" (ByVal wFormat As Integer) As Integer
       Public Declare Function SetClipboardData Lib "user32" (ByVal wFormat As Integer, ByVal hMem As Integer) As Integer
       Public Declare Function EmptyClipboard Lib "user32" () As Integer
@@ -90,7 +93,7 @@ Module basBMPToCmdButton
       Public Declare Function GlobalLock Lib "kernel32" (ByVal hMem As Integer) As Integer
       Public Declare Function GlobalUnlock Lib "kernel32" (ByVal hMem As Integer) As Integer
 
-      Public Declare Sub CopyMemory Lib "kernel32.dll" Alias "CopyMemory" (ByVal Destination As Integer, ByVal Source As Integer, ByVal Length As Integer)
+      Public Declare Sub CopyMemory Lib "kernel32.dll" Alias "RtlMoveMemory" (ByVal Destination As Integer, ByVal Source As Integer, ByVal Length As Integer)
 
       ''' <summary>
       ''' CF_DIB is the standard clipboard format for a device-independent bitmap; memory handed to
@@ -148,7 +151,7 @@ Module basBMPToCmdButton
 
         System.Windows.Forms.Application.DoEvents()
         'CLEAR THE CLIPBOARD AND COPY THE STANDARD PICTURE TO IT
-        System.Windows.Forms.Clipboard.SetDataObject(picSource)
+        System.Windows.Forms.Clipboard.SetDataObject(System.Drawing.Image.FromHbitmap(New IntPtr(picSource.Handle)), True)
         System.Windows.Forms.Application.DoEvents()
         'COPY THE MASK TO THE CLIPBOARD
         System.Windows.Forms.Application.DoEvents()
@@ -216,7 +219,7 @@ Module basBMPToCmdButton
           
           SelectObject(hMemDC, hbmOld)
       
-          SelectObject(hMemDC, hPalOld)
+          SelectPalette(hMemDC, hPalOld, True)
           DeleteDC(hMemDC)
       End Sub
       
@@ -248,7 +251,8 @@ Module basBMPToCmdButton
             ' Get the actual bitmap bits
             Dim bHandle As GCHandle = GCHandle.Alloc(bi, GCHandleType.Pinned)
             MessageBox.Show("11_1_1")
-            bDI = CType(Marshal.PtrToStructure(bHandle.AddrOfPinnedObject(), bDI.GetType), Byte())
+            ReDim bDI(47)
+            Marshal.Copy(bHandle.AddrOfPinnedObject(), bDI, 0, Len(bi))
             MessageBox.Show("11_1_1")
             bHandle.Free()
             
@@ -297,7 +301,7 @@ Module basBMPToCmdButton
             End If
 
             MessageBox.Show("17")
-            nResult = GetDIBits(hdcTarget, hbmMask, 0, bi.biSizeImage, bB(0), bDI(0), 0)
+            nResult = GetDIBits(hdcTarget, hbmMask, 0, bi.biSizeImage, bB, bDI, 0)
         
             MessageBox.Show("18")
             ' Layout: 48 bytes of header data (a 40-byte header plus two 4-byte color entries for
@@ -306,8 +310,8 @@ Module basBMPToCmdButton
             hMem = GlobalAlloc(GMEM_MOVEABLE Or GMEM_DDESHARE, bi.biSizeImage + 50)
             If (hMem) Then
                 lpMemory = GlobalLock(hMem)
-                CopyMemory(lpMemory, bDI(0), 48)
-                CopyMemory(lpMemory + 48, bB(0), bi.biSizeImage)
+                Marshal.Copy(bDI, 0, New IntPtr(lpMemory), 48)
+                Marshal.Copy(bB, 0, New IntPtr(lpMemory + 48), bi.biSizeImage)
                 nResult = GlobalUnlock(hMem)
         
                 'put out the bits
@@ -322,6 +326,7 @@ Module basBMPToCmdButton
             nResult = CloseClipboard()
 
         Catch ex As Exception
+            CloseClipboard()
             MessageBox.Show(ex.Message + " Ferlo " + ex.ToString)
         End Try
     End Sub
