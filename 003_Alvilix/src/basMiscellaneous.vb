@@ -68,17 +68,19 @@ Module basMiscellaneous
 		Dim A As Short
 		Dim sNew As String
 		Dim L As Short
+		Dim iStart As Integer
 
 		'replaces one or all instances of sLookFor with sReplaceWith in s;
 		'returns the new string
 
+		iStart = 1
 		If sLookFor = "" Then bDone = True
 		' An empty sLookFor would match at position 1 on every pass and never end the loop, so it
 		' returns s unchanged.
 		Do Until bDone
-			' Each pass searches from the start again and ignores case, so "ABC" matches a search
+			' Each pass searches after the last replacement and ignores case, so "ABC" matches a search
 			' for "abc".
-			A = InStr(1, s, sLookFor, CompareMethod.Text)
+			A = InStr(iStart, s, sLookFor, CompareMethod.Text)
 			L = Len(sLookFor)
 			If A > 0 Then
 				' Example: s = "a-b", sLookFor = "-", sReplaceWith = "+" gives A = 2 and L = 1, so
@@ -89,6 +91,7 @@ Module basMiscellaneous
 					bDone = True
 				Else
 					s = sNew
+					iStart = A + Len(sReplaceWith)
 				End If
 			Else
 				bDone = True
@@ -172,7 +175,7 @@ Module basMiscellaneous
 		FileDoCopy = False  'initialize
 
 		'~~~~~~~~~~~~~~~~~~~~~~~~~~
-		If InStr(sSrcPath, 1) > 0 Then
+		If InStr(sSrcPath, "*") > 0 Then
 			sFle = sSrcPath
 		Else
 			sFle = Dir(sSrcPath)
@@ -253,9 +256,9 @@ Module basMiscellaneous
 					Case System.Windows.Forms.DialogResult.Cancel
 						GoTo ErrorHandler
 				End Select
-				' The dialog repeats while the chosen name equals the active presentation's name,
+				' The dialog repeats while the chosen path equals the active presentation's full name,
 				' ignoring case. This throws into ErrorHandler if no presentation is open.
-				If UCase(.FileName) <> UCase(Connection.PowerPointApp.ActivePresentation.Name) Then
+				If UCase(.FileName) <> UCase(Connection.PowerPointApp.ActivePresentation.FullName) Then
 					Exit While
 				Else
 					Messager.ShowInformation(ResourceMessages.BasMis_ShFlSveDlg1() & vbNewLine & vbNewLine & ResourceMessages.BasMis_ShFlSveDlg2(), "")
@@ -328,6 +331,8 @@ ErrorHandler:
 			If s = "." Then
 				' The dot is kept: "b.ppt" has i = 2, so Right(s, 4) = ".ppt".
 				sFound = Trim(Right(sFileFullName, L - (i - 1))) 'right chars
+				Exit For
+			ElseIf s = "\" Then
 				Exit For
 			End If
 		Next 'i
