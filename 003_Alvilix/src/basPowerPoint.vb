@@ -113,7 +113,7 @@ Module basPowerPoint
         objPresentation = PresentationOpen(objPFile.TargetFileFullName, objPFile.TargetFileExtension)
         ' Any error since error trapping was switched off makes the result False, even when the
         ' target file was written.
-        If Err.Number <> 0 Then
+        If Err.Number <> 0 Or objPresentation Is Nothing Then
             bRetVal = False
             On Error GoTo 0
             Return bRetVal
@@ -219,15 +219,15 @@ Module basPowerPoint
         sPictures = ModusShapes.ListPictureNamesAndIDs()
         ' An empty list adds nothing to the tree and returns 0.
         If sPictures <> "" Then
-            arrPictures = Split(sPictures, vbTab)
+            arrPictures = Split(sPictures.TrimEnd(ControlChars.Tab), vbTab)
             For i = LBound(arrPictures) To UBound(arrPictures)
                 ' Returns the ID of the shape within this
                 ' slide
                 arrPicProps = Split(arrPictures(i), "|")
-                objTree.Nodes.Add(objParentNode)
+                objParentNode.Nodes.Add(arrPicProps(1), arrPicProps(0))
             Next i
-            ' Counts tab-separated entries, e.g. "a|1<tab>b|2" gives 2. A trailing tab adds an
-            ' empty final entry, so "a|1<tab>" gives 2.
+            ' Counts tab-separated entries, e.g. "a|1<tab>b|2" gives 2. A trailing tab is
+            ' dropped first, so "a|1<tab>" gives 1.
             iCount = UBound(arrPictures) - LBound(arrPictures) + 1
         End If
 
