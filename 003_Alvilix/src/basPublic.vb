@@ -111,7 +111,7 @@ Public Function GetPowerPointVersion() As Integer
         If CType(Connection.PowerPointApp, PowerPoint._Application).Version.ToString = "9.0" Then
             iPowerPointVersion = 9
         Else
-            iPowerPointVersion = CInt(CType(Connection.PowerPointApp, PowerPoint._Application).Version)
+            iPowerPointVersion = CInt(Double.Parse(CType(Connection.PowerPointApp, PowerPoint._Application).Version, System.Globalization.CultureInfo.InvariantCulture))
         End If
 
 
