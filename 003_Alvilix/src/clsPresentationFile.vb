@@ -95,7 +95,7 @@ Public Class clsPresentationFile
             End If
             'See if it was compressed. If so advise user.
             'if not compressed - skip!
-            If CLng(Me.SourceFileSize) >= CLng(Me.TargetFileSize) Then
+            If CLng(Me.SourceFileSize) > CLng(Me.TargetFileSize) Then
                 Return True
             Else
                 Return False

@@ -333,7 +333,7 @@ Public Class frmProgress
                 'Display messages
                 CreateMessageToDisplay(nElapsedTime)
 
-                ' Delete the target files that are larger than the source.
+                ' Delete the target files that are not smaller than the source.
                 DeleteUnCompressedFiles()
 
                 lblSlide.Visible = True

@@ -349,15 +349,18 @@ Public Class CompressionTests
     End Sub
 
     <Fact>
-    Public Sub APresentationWithoutPictures_EndsReducedByNothing()
-        Host(Built("Plain.ppt", False))
+    Public Sub APresentationWithoutPictures_IsNotCompressed()
+        Dim source As String = Built("Plain.ppt", False)
+        Host(source)
         PressCompress()
 
         Compress()
 
-        ' The copy is saved as it was, no larger than the source: one file, reduced by 0 %.
-        Assert.Equal({"1", "0 %", "Y:Plain" & Suffix & ".ppt"}, {Summary(0), Summary(3), Summary(5)})
-        Assert.Equal(File.ReadAllBytes(Path.Combine(Work, "Plain.ppt")), File.ReadAllBytes(Path.Combine(Work, "Plain" & Suffix & ".ppt")))
+        ' The copy comes out as large as the source: nothing counts as compressed, the copy is
+        ' removed and the source is open again.
+        Assert.Equal({"0", ResourceMessages.frmPrg_Crtmsg7, "N:Plain" & Suffix & ".ppt"}, {Summary(0), Summary(4), Summary(5)})
+        Assert.False(File.Exists(Path.Combine(Work, "Plain" & Suffix & ".ppt")))
+        Assert.Equal(source, App.ActivePresentation.FullName)
     End Sub
 
     <Fact>
