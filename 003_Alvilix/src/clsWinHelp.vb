@@ -132,6 +132,7 @@ Public Class clsWinHelp
 	''' </summary>
 	Public Declare Function HTMLHelp Lib "hhctrl.ocx" Alias "HtmlHelpA" (ByVal hWnd As IntPtr, ByVal lpHelpFile As String, ByVal uCommand As Int32, ByVal dwData As Int32) As Int32
 	Private Declare Function WinHelp Lib "user32" Alias "WinHelpA" (ByVal Hwnd As Integer, ByVal lpFileName As String, ByVal wCommand As Integer, ByVal dwData As Integer) As Integer
+	Private Declare Function WinHelpString Lib "user32" Alias "WinHelpA" (ByVal Hwnd As Integer, ByVal lpFileName As String, ByVal wCommand As Integer, ByVal dwData As String) As Integer
 	Private Declare Function FindFirstFile Lib "kernel32" Alias "FindFirstFileA" (ByVal lpFileName As String, ByRef lpFindFileData As WIN32_FIND_DATA) As Integer
 	Private Declare Function FindClose Lib "kernel32" (ByVal hFindFile As Integer) As Integer
 	Private Declare Function IsWindow Lib "user32" (ByVal Hwnd As Integer) As Integer
@@ -236,7 +237,7 @@ EH:
 		If Len(m_sFileName) = 0 Then On Error GoTo 0 : Tracing.TraceError(Me, Reflection.Assembly.GetExecutingAssembly.GetName().Name & "::clsWinHelp" & ResourceMessages.S_ERR_NotIntialized)   ' Error: Not initialized
 		' Only WinHelp files run a macro. For .chm files no call is made.
 		If m_sFileType = m_iFileType.cFileTypeWinHelp Then
-			If WinHelp(m_lHWndOwner, m_sFileName, HELP_COMMAND, Macro) = False Then
+			If WinHelpString(m_lHWndOwner, m_sFileName, HELP_COMMAND, Macro) = False Then
 				On Error GoTo 0 : Tracing.TraceError(Me, Reflection.Assembly.GetExecutingAssembly.GetName().Name & "::clsWinHelp" & ResourceMessages.S_ERR_CallToWinHelpFailed) ' Error: Call to WinHelp API failed
 			End If
 		ElseIf m_sFileType = m_iFileType.cFileTypeHTMLHelp Then
@@ -251,7 +252,7 @@ EH:
 		On Error GoTo EH
 		If Len(m_sFileName) = 0 Then On Error GoTo 0 : Tracing.TraceError(Me, Reflection.Assembly.GetExecutingAssembly.GetName().Name & "::clsWinHelp" & ResourceMessages.S_ERR_NotIntialized)   ' Error: Not initialized
 		If m_sFileType = m_iFileType.cFileTypeWinHelp Then
-			If WinHelp(m_lHWndOwner, m_sFileName, HELP_PARTIALKEY, Keyword) = False Then
+			If WinHelpString(m_lHWndOwner, m_sFileName, HELP_PARTIALKEY, Keyword) = False Then
 				On Error GoTo 0 : Tracing.TraceError(Me, Reflection.Assembly.GetExecutingAssembly.GetName().Name & "::clsWinHelp" & ResourceMessages.S_ERR_CallToWinHelpFailed) ' Error: Call to WinHelp API failed
 			End If
 		ElseIf m_sFileType = m_iFileType.cFileTypeHTMLHelp Then
@@ -373,7 +374,7 @@ EH:
 		If Len(m_sFileName) = 0 Then On Error GoTo 0 : Tracing.TraceError(Me, Reflection.Assembly.GetExecutingAssembly.GetName().Name & "::clsWinHelp" & ResourceMessages.S_ERR_NotIntialized)   ' Error: Not initialized
 		' WinHelp gets an empty keyword with HELP_PARTIALKEY. For .chm files no call is made.
 		If m_sFileType = m_iFileType.cFileTypeWinHelp Then
-			If WinHelp(m_lHWndOwner, m_sFileName, HELP_PARTIALKEY, "") = False Then
+			If WinHelpString(m_lHWndOwner, m_sFileName, HELP_PARTIALKEY, "") = False Then
 				On Error GoTo 0 : Tracing.TraceError(Me, Reflection.Assembly.GetExecutingAssembly.GetName().Name & "::clsWinHelp" & ResourceMessages.S_ERR_CallToWinHelpFailed) ' Error: Call to WinHelp API failed
 			End If
 		ElseIf m_sFileType = m_iFileType.cFileTypeHTMLHelp Then
