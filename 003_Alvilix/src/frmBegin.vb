@@ -55,6 +55,7 @@ Public Class frmBegin
             Dim _ofrmProgress As New frmProgress
 
             If Me.ValidateFormSelection = False Then
+                _ofrmProgress.Dispose()
                 Exit Sub
             End If
             With CompressLevel1
@@ -100,6 +101,7 @@ Public Class frmBegin
             ' Nothing may touch this form after Dispose.
             Me.Hide()
             _ofrmProgress.ShowDialog()
+            _ofrmProgress.Dispose()
             Me.Close()
             Me.Dispose()
         End If
@@ -121,7 +123,7 @@ Public Class frmBegin
                 ' the target becomes TargetFolderName & "Q1\Sales\".
                 Dim tmpFolderName As String = sDir.Remove(0, folderNameForMultipleFiles.Length)
                 If tmpFolderName.Length > 0 Then
-                    tmpFolderName = tmpFolderName.Remove(0, 1)
+                    tmpFolderName = tmpFolderName.TrimStart("\"c)
                     objcolFilesToCompress.TargetFileFullName = Me.TargetFolderName & tmpFolderName & "\"
                 Else
                     ' Files directly in the root folder go straight into the target folder, with
@@ -394,7 +396,7 @@ Public Class frmBegin
                     Me.SetTargetMultipleFilesInCollection(Label6.Text, "*.pp?")
                 Else
                     folderNameForMultipleFiles = String.Empty
-                    Messager.ShowError(String.Format("{0} " & ResourceMessages.frmBgn_BtnBrClkMsg2, Me.folderNameForMultipleFiles), gsAppTitle)
+                    Messager.ShowError(String.Format("{0} " & ResourceMessages.frmBgn_BtnBrClkMsg2, FolderBrowserDialog1.SelectedPath), gsAppTitle)
                 End If
             End If
         End If
@@ -416,7 +418,7 @@ Public Class frmBegin
                 Me.Label4.Text = Me.TargetFolderName
             Else
                 Me.TargetFolderName = String.Empty
-                Messager.ShowError(String.Format("{0} " & ResourceMessages.frmBgn_BtnBrClkMsg2, Me.TargetFolderName), gsAppTitle)
+                Messager.ShowError(String.Format("{0} " & ResourceMessages.frmBgn_BtnBrClkMsg2, FolderBrowserDialog1.SelectedPath), gsAppTitle)
             End If
         End If
 
@@ -430,24 +432,24 @@ Public Class frmBegin
     End Sub
     Private Sub PicBoxSingle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBoxSingle.Click
         ' ImageList1 index 0 is the selected option image and index 1 the unselected one.
-        opt_chk = New Bitmap(Me.ImageList1.Images.Item(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(Me.ImageList1.Images.Item(0))
         Me.PicBoxSingle.Image = opt_chk
-        opt_unchk = New Bitmap(Me.ImageList1.Images.Item(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(Me.ImageList1.Images.Item(1))
         Me.PcBoxMulti.Image = opt_unchk
         RadioButton3.Focus()
     End Sub
     'description : Called when user clicks the picture box
     Private Sub PcBoxMulti_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PcBoxMulti.Click
-        opt_chk = New Bitmap(Me.ImageList1.Images.Item(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(Me.ImageList1.Images.Item(0))
         Me.PcBoxMulti.Image = opt_chk
-        opt_unchk = New Bitmap(Me.ImageList1.Images.Item(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(Me.ImageList1.Images.Item(1))
         Me.PicBoxSingle.Image = opt_unchk
         Me.RadioButton2.Focus()
     End Sub
 
     Private Sub RadioButton3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton3.Click
-        opt_chk = New Bitmap(Me.ImageList1.Images.Item(0))
-        Me.opt_unchk = New Bitmap(Me.ImageList1.Images.Item(1))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(Me.ImageList1.Images.Item(0))
+        If Me.opt_unchk Is Nothing Then Me.opt_unchk = New Bitmap(Me.ImageList1.Images.Item(1))
         Me.PicBoxSingle.Image = opt_chk
         Me.PcBoxMulti.Image = opt_unchk
         Me.Add_inDefaultValues()
