@@ -131,7 +131,7 @@ Public Class frmBeginExt
                 ' is empty and the target folder is used as is.
                 sartialFileName = sDir.Remove(0, Me.folderNameForMultipleFiles.Length)
                 If sartialFileName.Length > 0 Then
-                    sartialFileName = sartialFileName.Remove(0, 1)
+                    sartialFileName = sartialFileName.TrimStart("\"c)
                     clsPacckFile.TargetFileFullName = Me.TargetFolderName & sartialFileName & "\"
                 Else
                     clsPacckFile.TargetFileFullName = Me.TargetFolderName
@@ -441,7 +441,7 @@ Public Class frmBeginExt
 
                 Else
                     Me.folderNameForMultipleFiles = String.Empty
-                    Messager.ShowError(String.Format("{0} " & ResourceMessages.frmBgn_BtnBrClkMsg2(), Me.folderNameForMultipleFiles), gsAppTitle)
+                    Messager.ShowError(String.Format("{0} " & ResourceMessages.frmBgn_BtnBrClkMsg2(), FolderBrowserDialog1.SelectedPath), gsAppTitle)
                 End If
             End If
         End If
@@ -461,7 +461,7 @@ Public Class frmBeginExt
                 Me.Label4.Text = Me.TargetFolderName
             Else
                 Me.TargetFolderName = String.Empty
-                Messager.ShowError(String.Format("{0} " & ResourceMessages.frmBgn_BtnBrClkMsg2(), Me.TargetFolderName), gsAppTitle)
+                Messager.ShowError(String.Format("{0} " & ResourceMessages.frmBgn_BtnBrClkMsg2(), FolderBrowserDialog1.SelectedPath), gsAppTitle)
             End If
         End If
     End Sub
@@ -475,28 +475,28 @@ Public Class frmBeginExt
     Private Sub PicBoxSingle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicBoxSingle.Click
 
         ' ImageList1 item 0 is the selected option image and item 1 is the unselected one.
-        opt_chk = New Bitmap(ImageList1.Images.Item(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(ImageList1.Images.Item(0))
         PicBoxSingle.Image = opt_chk
 
-        opt_unchk = New Bitmap(ImageList1.Images.Item(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(ImageList1.Images.Item(1))
         PcBoxMulti.Image = opt_unchk
         RadioButton3.Focus()
 
     End Sub
 
     Private Sub PcBoxMulti_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PcBoxMulti.Click
-        opt_chk = New Bitmap(ImageList1.Images.Item(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(ImageList1.Images.Item(0))
         PcBoxMulti.Image = opt_chk
 
-        opt_unchk = New Bitmap(ImageList1.Images.Item(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(ImageList1.Images.Item(1))
         PicBoxSingle.Image = opt_unchk
         RadioButton2.Focus()
 
     End Sub
 
     Private Sub RadioButton3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton3.Click
-        opt_chk = New Bitmap(ImageList1.Images.Item(0))
-        opt_unchk = New Bitmap(ImageList1.Images.Item(1))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(ImageList1.Images.Item(0))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(ImageList1.Images.Item(1))
         PicBoxSingle.Image = opt_chk
         PcBoxMulti.Image = opt_unchk
         Add_inDefaultValues()
