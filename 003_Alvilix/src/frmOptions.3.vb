@@ -131,7 +131,7 @@ Partial Public Class frmOptions
             Messager.ShowInformation(ResourceMessages.frmOpt_Vlidtng_msgBx1, ResourceMessages.frmOpt_Vlidtng_msgbx2)
             
             ' Takes the user back to the suffix box with its whole text selected, ready to retype.
-            Me.TabPage1.Select()
+            If Me.TabControl1.TabPages.Contains(Me.TabPage1) Then Me.TabControl1.SelectedTab = Me.TabPage1
             Me.txtFileSuffix.Focus()
             Me.txtFileSuffix.SelectionStart = 0
             Me.txtFileSuffix.SelectionLength = Len(Me.txtFileSuffix.Text)
@@ -311,8 +311,11 @@ Partial Public Class frmOptions
 	
 	Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click
         ' Choosing the second tab selects the custom level. Setting Checked here does not raise
-        ' rdCustom_Click.
-        If Me.TabControl1.SelectedIndex = 1 Then Me.rdCustom.Checked = True
+        ' rdCustom_Click, so it is called as well.
+        If Me.TabControl1.SelectedIndex = 1 Then
+            Me.rdCustom.Checked = True
+            Me.rdCustom_Click(sender, e)
+        End If
         If Me.TabControl1.SelectedIndex = 1 Then
             Me.buttonCustom.Enabled = True
         Else
@@ -326,11 +329,11 @@ Partial Public Class frmOptions
 	''' </summary>
 	Private Sub pictureBoxLow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxLow.Click
 		'check the compression level low option
-		opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
+		If opt_chk Is Nothing Then opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
 		Me.pictureBoxLow.Image = opt_chk
 		
 		' One unchecked bitmap is shared by all three other picture boxes.
-		opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
+		If opt_unchk Is Nothing Then opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
 		Me.pictureBoxMed.Image = opt_unchk
 		Me.pictureBoxHigh.Image = opt_unchk
 		Me.pictureBoxCustom.Image = opt_unchk
@@ -340,10 +343,10 @@ Partial Public Class frmOptions
 	
 	Private Sub pictureBoxMed_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxMed.Click
 		'check the compression level low option
-		opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
+		If opt_chk Is Nothing Then opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
 		Me.pictureBoxMed.Image = opt_chk
 		
-		opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
+		If opt_unchk Is Nothing Then opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
 		Me.pictureBoxLow.Image = opt_unchk
 		Me.pictureBoxHigh.Image = opt_unchk
 		Me.pictureBoxCustom.Image = opt_unchk
@@ -352,10 +355,10 @@ Partial Public Class frmOptions
 	
 	Private Sub pictureBoxHigh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxHigh.Click
 		'check the compression level low option
-		opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
+		If opt_chk Is Nothing Then opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
 		Me.pictureBoxHigh.Image = opt_chk
 		
-		opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
+		If opt_unchk Is Nothing Then opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
 		Me.pictureBoxMed.Image = opt_unchk
 		Me.pictureBoxLow.Image = opt_unchk
 		Me.pictureBoxCustom.Image = opt_unchk
@@ -364,10 +367,10 @@ Partial Public Class frmOptions
 	
 	Private Sub pictureBoxCustom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxCustom.Click
 		'check the compression level low option
-		opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
+		If opt_chk Is Nothing Then opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
 		Me.pictureBoxCustom.Image = opt_chk
 		
-		opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
+		If opt_unchk Is Nothing Then opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
 		Me.pictureBoxMed.Image = opt_unchk
 		Me.pictureBoxHigh.Image = opt_unchk
 		Me.pictureBoxLow.Image = opt_unchk
@@ -379,10 +382,10 @@ Partial Public Class frmOptions
 	''' </summary>
 	Private Sub rdLow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdLow.Click
         'check the compression level low option
-		opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
+		If opt_chk Is Nothing Then opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
 		Me.pictureBoxLow.Image = opt_chk
 		
-		opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
+		If opt_unchk Is Nothing Then opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
 		Me.pictureBoxMed.Image = opt_unchk
 		Me.pictureBoxHigh.Image = opt_unchk
 		Me.pictureBoxCustom.Image = opt_unchk
@@ -390,10 +393,10 @@ Partial Public Class frmOptions
 	
 	Private Sub rdMedium_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdMedium.Click
         'check the compression level low option
-		opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
+		If opt_chk Is Nothing Then opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
 		Me.pictureBoxMed.Image = opt_chk
 		
-		opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
+		If opt_unchk Is Nothing Then opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
 		Me.pictureBoxLow.Image = opt_unchk
 		Me.pictureBoxHigh.Image = opt_unchk
 		Me.pictureBoxCustom.Image = opt_unchk
@@ -401,10 +404,10 @@ Partial Public Class frmOptions
 	
 	Private Sub rdHigh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdHigh.Click
         'check the compression level low option
-		opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
+		If opt_chk Is Nothing Then opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
 		Me.pictureBoxHigh.Image = opt_chk
 		
-		opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
+		If opt_unchk Is Nothing Then opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
 		Me.pictureBoxMed.Image = opt_unchk
 		Me.pictureBoxLow.Image = opt_unchk
 		Me.pictureBoxCustom.Image = opt_unchk
@@ -412,10 +415,10 @@ Partial Public Class frmOptions
 	
 	Private Sub rdCustom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdCustom.Click
         'check the compression level low option
-		opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
+		If opt_chk Is Nothing Then opt_chk = New System.Drawing.Bitmap(Me.ImageList1.Images(0))
 		Me.pictureBoxCustom.Image = opt_chk
 		
-		opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
+		If opt_unchk Is Nothing Then opt_unchk = New System.Drawing.Bitmap(Me.ImageList1.Images(1))
 		Me.pictureBoxMed.Image = opt_unchk
 		Me.pictureBoxHigh.Image = opt_unchk
 		Me.pictureBoxLow.Image = opt_unchk
