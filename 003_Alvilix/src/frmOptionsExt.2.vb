@@ -125,7 +125,7 @@ Partial Public Class frmOptionsExt
         ' nothing is saved and False is returned, so the form stays open.
         If Len(Trim(txtFileSuffix.Text)) < 4 Then
             Messager.ShowInformation(ResourceMessages.frmOpt_Vlidtng_msgBx1, ResourceMessages.frmOpt_Vlidtng_msgbx2)
-            TabPage1.Select()
+            If TabControl1.TabPages.Contains(TabPage1) Then TabControl1.SelectedTab = TabPage1
             With txtFileSuffix
                 .Focus()
                 .SelectionStart = 0
@@ -290,7 +290,7 @@ Partial Public Class frmOptionsExt
     End Sub
 
     Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click
-        If TabControl1.SelectedIndex = 1 Then rdCustom.Checked = True
+        If TabControl1.SelectedIndex = 1 Then rdCustom.Checked = True : rdCustom_Click(sender, e)
         'btnDefaults only needs to work on the Custom Options tab
         If TabControl1.SelectedIndex = 1 Then
             buttonCustom.Enabled = True
@@ -304,10 +304,10 @@ Partial Public Class frmOptionsExt
     ''' other three the unselected one.
     ''' </summary>
     Private Sub pictureBoxLow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxLow.Click
-        opt_chk = New Bitmap(ImageList1.Images(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(ImageList1.Images(0))
         pictureBoxLow.Image = opt_chk
 
-        opt_unchk = New Bitmap(ImageList1.Images(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(ImageList1.Images(1))
         pictureBoxMed.Image = opt_unchk
         pictureBoxHigh.Image = opt_unchk
         pictureBoxCustom.Image = opt_unchk
@@ -315,10 +315,10 @@ Partial Public Class frmOptionsExt
     End Sub
 
     Private Sub pictureBoxMed_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxMed.Click
-        opt_chk = New Bitmap(ImageList1.Images(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(ImageList1.Images(0))
         pictureBoxMed.Image = opt_chk
 
-        opt_unchk = New Bitmap(ImageList1.Images(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(ImageList1.Images(1))
         pictureBoxLow.Image = opt_unchk
         pictureBoxHigh.Image = opt_unchk
         pictureBoxCustom.Image = opt_unchk
@@ -326,10 +326,10 @@ Partial Public Class frmOptionsExt
     End Sub
 
     Private Sub pictureBoxHigh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxHigh.Click
-        opt_chk = New Bitmap(ImageList1.Images(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(ImageList1.Images(0))
         pictureBoxHigh.Image = opt_chk
 
-        opt_unchk = New Bitmap(ImageList1.Images(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(ImageList1.Images(1))
         pictureBoxMed.Image = opt_unchk
         pictureBoxLow.Image = opt_unchk
         pictureBoxCustom.Image = opt_unchk
@@ -337,10 +337,10 @@ Partial Public Class frmOptionsExt
     End Sub
 
     Private Sub pictureBoxCustom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureBoxCustom.Click
-        opt_chk = New Bitmap(ImageList1.Images(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(ImageList1.Images(0))
         pictureBoxCustom.Image = opt_chk
 
-        opt_unchk = New Bitmap(ImageList1.Images(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(ImageList1.Images(1))
         pictureBoxMed.Image = opt_unchk
         pictureBoxHigh.Image = opt_unchk
         pictureBoxLow.Image = opt_unchk
@@ -352,40 +352,40 @@ Partial Public Class frmOptionsExt
     ''' setting Checked from code raises no Click.
     ''' </summary>
     Private Sub rdLow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdLow.Click
-        opt_chk = New Bitmap(ImageList1.Images(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(ImageList1.Images(0))
         pictureBoxLow.Image = opt_chk
 
-        opt_unchk = New Bitmap(ImageList1.Images(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(ImageList1.Images(1))
         pictureBoxMed.Image = opt_unchk
         pictureBoxHigh.Image = opt_unchk
         pictureBoxCustom.Image = opt_unchk
     End Sub
 
     Private Sub rdMedium_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdMedium.Click
-        opt_chk = New Bitmap(ImageList1.Images(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(ImageList1.Images(0))
         pictureBoxMed.Image = opt_chk
 
-        opt_unchk = New Bitmap(ImageList1.Images(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(ImageList1.Images(1))
         pictureBoxLow.Image = opt_unchk
         pictureBoxHigh.Image = opt_unchk
         pictureBoxCustom.Image = opt_unchk
     End Sub
 
     Private Sub rdHigh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdHigh.Click
-        opt_chk = New Bitmap(ImageList1.Images(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(ImageList1.Images(0))
         pictureBoxHigh.Image = opt_chk
 
-        opt_unchk = New Bitmap(ImageList1.Images(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(ImageList1.Images(1))
         pictureBoxMed.Image = opt_unchk
         pictureBoxLow.Image = opt_unchk
         pictureBoxCustom.Image = opt_unchk
     End Sub
 
     Private Sub rdCustom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdCustom.Click
-        opt_chk = New Bitmap(ImageList1.Images(0))
+        If opt_chk Is Nothing Then opt_chk = New Bitmap(ImageList1.Images(0))
         pictureBoxCustom.Image = opt_chk
 
-        opt_unchk = New Bitmap(ImageList1.Images(1))
+        If opt_unchk Is Nothing Then opt_unchk = New Bitmap(ImageList1.Images(1))
         pictureBoxMed.Image = opt_unchk
         pictureBoxHigh.Image = opt_unchk
         pictureBoxLow.Image = opt_unchk

@@ -228,6 +228,9 @@ Public Class DialogTests
                     example = Find(Of Label)(f, "lblExample").Text
                     Find(Of CheckBox)(f, "chkToolBarVisible").Checked = False
                     Find(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                    Click(f, "TabControl1")
+                    Dim glyph As Func(Of String, Image) = Function(box) Find(Of PictureBox)(f, box).Image
+                    shown &= "|" & (glyph("pictureBoxCustom") IsNot glyph("pictureBoxLow")) & "|" & (glyph("pictureBoxHigh") Is glyph("pictureBoxLow"))
                     Find(Of RadioButton)(f, "rdCustom").Checked = True
                     Application.DoEvents()
                     Dim tree As TreeView = Find(Of TreeView)(f, "TreeView1")
@@ -239,8 +242,9 @@ Public Class DialogTests
                     Click(f, "buttonOK")
                 End Sub)
 
-        ' The shipped INI: suffix _Calvetro, high level (its profile compresses the masters), toolbar shown.
-        Assert.Equal(String.Join("|", "_Calvetro", True, True, ResourceMessages.LstOpt_TrItm5, 3), shown)
+        ' The shipped INI: suffix _Calvetro, high level (its profile compresses the masters), toolbar
+        ' shown. Choosing the custom tab moves the level's tick from high to custom.
+        Assert.Equal(String.Join("|", "_Calvetro", True, True, True, True, ResourceMessages.LstOpt_TrItm5, 3), shown)
         Assert.Contains("'MyPresentation_tiny.ppt'", example)
         Assert.False(Connection.Init.OfficeUI.cmdTBarToolBar.Visible)
         gsSuffix = ""
