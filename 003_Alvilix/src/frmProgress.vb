@@ -30,9 +30,9 @@ Public Class frmProgress
         Dim ProcessorType As String
         ext = New IO.FileInfo(Filename_in).Extension
         ' Extension keeps its leading dot, so it is stripped and lowercased to match the processor
-        ' keys ("Deck.PPT" gives "ppt"). A name with no extension gives an empty Extension, and
-        ' Remove then throws.
-        ext = ext.Remove(0, 1).ToLower()
+        ' keys ("Deck.PPT" gives "ppt"). A name with no extension gives an empty Extension, which
+        ' matches no processor.
+        If ext.Length > 0 Then ext = ext.Remove(0, 1).ToLower()
 
         ' and get the DocumentProcessor
         Dim ObjProcess As garlador.DocumentProcessor
@@ -51,10 +51,9 @@ Public Class frmProgress
 
         ' and in a Try/Catch block.
         ' Should never know WHAT these guys will throw at us...
-        ObjProcess.InitializeFromFile(Filename_in)
-        ' Only Process is guarded. An exception from InitializeFromFile reaches the Catch in
-        ' CompressSlideImages and ends the whole run.
+        ' InitializeFromFile and Process are both guarded, so one bad file does not end the run.
         Try
+            ObjProcess.InitializeFromFile(Filename_in)
             ObjProcess.Process()
         Catch ex As Exception
             garlador.Tracing.TraceError(Me, ex)
@@ -405,11 +404,12 @@ Public Class frmProgress
                     If bExportSts = True Then
                         fsFinal = IO.File.Open(sFileName, IO.FileMode.Open, IO.FileAccess.Read)
                         imgtyp = New Drawing.Bitmap(fsFinal)
+                        LeadThumbNail.Image = imgtyp.GetThumbnailImage(LeadThumbNail.Width, LeadThumbNail.Height, cb, IntPtr.Zero)
+                        imgtyp.Dispose()
                         ' The stream is closed before the temp file is deleted below, so the
                         ' delete is not blocked by an open handle.
                         fsFinal.Close()
                         fsFinal = Nothing
-                        LeadThumbNail.Image = imgtyp.GetThumbnailImage(LeadThumbNail.Width, LeadThumbNail.Height, cb, IntPtr.Zero)
                         LeadCompress.Image = LeadThumbNail.Image
                         Application.DoEvents()
                         Exit For
@@ -448,25 +448,24 @@ Public Class frmProgress
 
         Dim n As Integer = 0
         Dim z As clsPresentationFile
-        Dim nPlSz As Integer = 0
-        Dim nTfSz As Integer = 0
+        Dim nPlSz As Long = 0
+        Dim nTfSz As Long = 0
         Dim nComp As Double = 0
         Try
             ' count only the files compressed
             If collFilesToCompress.Count = 1 Then
                 z = collFilesToCompress.Item(0)
-                ' Sizes are held as Integer. A file or total above 2,147,483,647 bytes throws
-                ' OverflowException, which the empty Catch swallows, leaving the later labels
-                ' unset.
-                nPlSz = CInt(z.SourceFileSize)
+                ' Sizes are held as Long, so files and totals above 2,147,483,647 bytes are
+                ' counted.
+                nPlSz = CLng(z.SourceFileSize)
                 If collFilesToCompress(0).IsProcessed = True Then
                     If collFilesToCompress(0).TargetFileIsCompressed = True Then
                         n = 1
-                        nPlSz = CInt(z.SourceFileSize)
-                        nTfSz = CInt(z.TargetFileSize)
+                        nPlSz = CLng(z.SourceFileSize)
+                        nTfSz = CLng(z.TargetFileSize)
                     Else
                         n = 0
-                        nPlSz = CInt(z.SourceFileSize)
+                        nPlSz = CLng(z.SourceFileSize)
                         nTfSz = 0
                         lbl5.Text = ResourceMessages.frmPrg_Crtmsg7
                     End If
@@ -475,8 +474,8 @@ Public Class frmProgress
                 For Each z In collFilesToCompress
                     If z.TargetFileIsCompressed = True Then
                         n = n + 1
-                        nPlSz = CInt(nPlSz + CDbl(z.SourceFileSize))
-                        nTfSz = CInt(nTfSz + CDbl(z.TargetFileSize))
+                        nPlSz = CLng(nPlSz + CDbl(z.SourceFileSize))
+                        nTfSz = CLng(nTfSz + CDbl(z.TargetFileSize))
                     End If
                 Next
             End If
