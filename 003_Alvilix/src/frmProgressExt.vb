@@ -41,11 +41,10 @@ Partial Public Class frmProgressExt
 		End If
 
 		Tracing.TraceInformation(Me, ResourceMessages.frmPrg_PrsFil_UsPr() & ": " & dp.GetType.Name)
-		' InitializeFromFile sits outside the Try, so its exceptions reach CompressSlideImages and
-		' end the whole run. Only Process failures are logged here, and Cleanup still runs after
+		' Failures in InitializeFromFile and Process are logged here, and Cleanup still runs after
 		' them.
-		dp.InitializeFromFile(Filename_in)
 		Try
+			dp.InitializeFromFile(Filename_in)
 			dp.Process()
 		Catch ex As Exception
 			Tracing.TraceError(Me, ex)
@@ -145,6 +144,7 @@ Partial Public Class frmProgressExt
 			Application.DoEvents()
 		Catch ex As Exception
 			Tracing.TraceInformation(Me, ex.Message)
+			Messager.ShowError(ex.Message, String.Empty)
 		End Try
 
 	End Sub
@@ -353,9 +353,10 @@ Partial Public Class frmProgressExt
 					If GotImageFromSlide Then
 						fsrIn = File.Open(sTMP, FileMode.Open, FileAccess.Read)
 						TEMPBMP = New System.Drawing.Bitmap(fsrIn)
+						LeadThumbNail.Image = TEMPBMP.GetThumbnailImage(LeadThumbNail.Width, LeadThumbNail.Height, MyCallBack, IntPtr.Zero)
+						TEMPBMP.Dispose()
 						fsrIn.Close()
 						fsrIn = Nothing
-						LeadThumbNail.Image = TEMPBMP.GetThumbnailImage(LeadThumbNail.Width, LeadThumbNail.Height, MyCallBack, IntPtr.Zero)
 						LeadCompress.Image = LeadThumbNail.Image
 						System.Windows.Forms.Application.DoEvents()
 						Exit For
@@ -395,10 +396,9 @@ Partial Public Class frmProgressExt
 	Private Sub CreateMessageToDisplay(ByVal lTime As Long)
 		Try
 			Dim iCompressCount As Integer = 0
-			' Totals are Integer, so sums past 2,147,483,647 bytes throw. The empty Catch then
-			' leaves the labels as far as they got.
-			Dim iTotalOriginalBytes As Integer = 0
-			Dim iTotalTargetBytes As Integer = 0
+			' Totals are Long, so sums past 2,147,483,647 bytes still fit.
+			Dim iTotalOriginalBytes As Long = 0
+			Dim iTotalTargetBytes As Long = 0
 			Dim dPercentCompressed As Double = 0
 
 			' With one file, its original size counts even when it was not compressed. With
