@@ -52,8 +52,12 @@ Namespace garlador
 		Public Overrides Function Process() As Boolean
 			Tracing.TraceInformation(Me, ResourceMessages.ImgPrsor_Pros_Open & ": " & SourceFilename_)
 			Dim IO As ImageObject = ImageObject.CreateImageObject
-			IO.Load(SourceFilename_)
-			IO.SaveJPG(TargetFilename_, 0.8F)
+			Try
+				If Not IO.Load(SourceFilename_) Then Return False
+				If Not IO.SaveJPG(TargetFilename_, 0.8F) Then Return False
+			Finally
+				IO.Unload()
+			End Try
 			IO = Nothing
 			Tracing.TraceInformation(Me, ResourceMessages.ImgPrsor_Pros_Fnsh)
 			Return True
