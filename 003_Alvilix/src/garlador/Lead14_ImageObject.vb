@@ -31,6 +31,7 @@ Public Class Lead14_ImageObject
             Bitmap_.Dispose()
         End If
         Bitmap_ = Nothing
+        imageInfo = Nothing
     End Sub
 
     Public Overloads Overrides Function Load( _
@@ -84,19 +85,23 @@ Public Class Lead14_ImageObject
                     Image_in.Width, Image_in.Height, Image.GetPixelFormatSize(Image_in.PixelFormat), _
                     Leadtools.RasterByteOrder.Bgr, Leadtools.RasterViewPerspective.TopLeft, Nothing, Nothing)
                 With Bitmap_.CreateGdiPlusGraphics()
-                    .Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-                    .Graphics.DrawImage(Image_in, _
-                        New System.Drawing.Rectangle(0, 0, Image_in.Width, Image_in.Height), _
-                        New System.Drawing.Rectangle(0, 0, Image_in.Width, Image_in.Height), _
-                        GraphicsUnit.Pixel)
-                    ' Disposes only the graphics wrapper; Bitmap_ keeps the drawn pixels.
-                    .Dispose()
+                    Try
+                        .Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                        .Graphics.DrawImage(Image_in, _
+                            New System.Drawing.Rectangle(0, 0, Image_in.Width, Image_in.Height), _
+                            New System.Drawing.Rectangle(0, 0, Image_in.Width, Image_in.Height), _
+                            GraphicsUnit.Pixel)
+                    Finally
+                        ' Disposes only the graphics wrapper; Bitmap_ keeps the drawn pixels.
+                        .Dispose()
+                    End Try
                 End With
             ElseIf TypeOf Image_in Is System.Drawing.Image Then
                 Bitmap_ = New Leadtools.RasterImage(Image_in)
             End If
         Catch exAll As Exception
             Tracing.TraceError(Me, exAll)
+            Unload()
             Return False
         End Try
         Return True
@@ -189,7 +194,7 @@ Public Class Lead14_ImageObject
         If Not HasImage Then Return False
 
         Try
-            SavePictureFile(Filename_in)
+            If Not SavePictureFile(Filename_in) Then Return False
         Catch exAll As Exception
             Tracing.TraceError(Me, exAll)
             Return False
@@ -311,8 +316,8 @@ Public Class Lead14_ImageObject
                 'J2K
                 Depth = 24
                 QualityFactor = CompressionLevel
-                If QualityFactor = 0 Then
-                    ' Level 0 means lossless. Any other level targets a file size.
+                If QualityFactor = 0 OrElse imageInfo Is Nothing Then
+                    ' Level 0, or no source file information, means lossless. Any other level targets a file size.
                     Me.Codecs_.Options.Jpeg2000.Save.CompressionControl = Codecs.CodecsJpeg2000CompressionControl.Lossless
                 Else
                     Me.Codecs_.Options.Jpeg2000.Save.CompressionControl = Codecs.CodecsJpeg2000CompressionControl.Size
@@ -340,8 +345,8 @@ Public Class Lead14_ImageObject
 
     ''' <summary>
     ''' Sets the WMF load resolution from the configured target DPI. It is skipped under compression
-    ''' tactic A or for a transparent shape, and then the options left by an earlier call stay in
-    ''' effect. Always returns True.
+    ''' tactic A or for a transparent shape, and then the WMF load resolution is set to 0.
+    ''' Always returns True.
     ''' </summary>
     Private Function ShapeImageDPI() As Boolean
         Dim DPIDefaultMin As Integer
@@ -386,6 +391,9 @@ Public Class Lead14_ImageObject
                 Me.Codecs_.Options.Wmf.Load.XResolution = 0
                 Me.Codecs_.Options.Wmf.Load.YResolution = 0
             End If
+        Else
+            Me.Codecs_.Options.Wmf.Load.XResolution = 0
+            Me.Codecs_.Options.Wmf.Load.YResolution = 0
         End If
 
         Return True
