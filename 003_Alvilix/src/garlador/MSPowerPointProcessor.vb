@@ -132,6 +132,10 @@ Public Class MSPowerPointProcessor
               & TargetFilename_, sHdrMsg)
             Tracing.TraceInformation(Me, sHdrMsg)
             Connection.Init.OfficeUI.Status(sHdrMsg)
+            If Not (Connection.IsCalledFromAddin And collFilesToCompress.Count = 1) Then
+                If Not (pptPresentation Is Nothing) Then pptPresentation.Close()
+            End If
+            pptPresentation = Nothing
             Return False
         End If
 
@@ -241,6 +245,7 @@ Public Class MSPowerPointProcessor
 
             'Delete the original Document. Create our properly named Document.
             'NOTE that the Save here has overwritten the caller's file.
+            pptPresentation = Nothing
             On Error Resume Next
             pptPresentation = PresentationOpen(oPrstFile.TargetFileFullName, oPrstFile.TargetFileExtension)
             If Err.Number = -2147467259 Then
@@ -270,7 +275,7 @@ Public Class MSPowerPointProcessor
         If Connection.IsCalledFromAddin And collFilesToCompress.Count = 1 Then
             If oPrstFile.TargetFileIsCompressed = False Then CloseCompressedFileAndReOpenOriginal(oPrstFile, pptPresentation)
         Else
-            pptPresentation.Close()
+            If Not (pptPresentation Is Nothing) Then pptPresentation.Close()
         End If
 
         pptPresentation = Nothing
@@ -303,13 +308,13 @@ CCancel:
 
     ''' <summary>
     ''' Both arguments are ByRef, so afterwards the caller's presentation variable refers to the
-    ''' reopened source. objPresentation must be open when this is called, since it is closed first.
+    ''' reopened source. objPresentation, when set, must be open when this is called, since it is closed first.
     ''' </summary>
     Private Sub CloseCompressedFileAndReOpenOriginal(ByRef objPFile As clsPresentationFile, ByRef objPresentation As Microsoft.Office.Interop.PowerPoint.Presentation)
         Dim sHdrMsg As String = ResourceMessages.MSPP_CloseReopn_cls & ":  " & objPFile.TargetFileName & "..."
         Tracing.TraceInformation(Me, sHdrMsg)
         Connection.Init.OfficeUI.Status(sHdrMsg)
-        objPresentation.Close()
+        If Not (objPresentation Is Nothing) Then objPresentation.Close()
 
         sHdrMsg = ResourceMessages.MSPP_CloseReopn_Dlt & ":  " & objPFile.TargetFileName & "..."
         Tracing.TraceInformation(Me, sHdrMsg)
@@ -348,10 +353,11 @@ CCancel:
                     imgstream = System.IO.File.Open(sTempFilename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                     ' Create the image from the temporary folder
                     Bms = New Bitmap(imgstream)
-                    imgstream.Close()
-                    imgstream = Nothing
 
                     Tracing.TraceLeadCtrl(Bms.GetThumbnailImage(Tracing.LeadCtrl_.Width, Tracing.LeadCtrl_.Height, cb, IntPtr.Zero))
+                    Bms.Dispose()
+                    imgstream.Close()
+                    imgstream = Nothing
 
                     System.Windows.Forms.Application.DoEvents()
                 End If
