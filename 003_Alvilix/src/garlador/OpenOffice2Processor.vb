@@ -188,6 +188,16 @@ Partial Public Class OpenOffice2Processor
     sw.Write(content)
     sw.Flush()
     sw.Close()
+
+    ' the package manifest lists every picture by path as well
+    Dim ManifestFile As String = WorkFolder_ & "\META-INF\manifest.xml"
+    If System.IO.File.Exists(ManifestFile) Then
+      content = System.IO.File.ReadAllText(ManifestFile)
+      For Each S In FileReplacements_.Keys
+        content = content.Replace(S, CStr(FileReplacements_.Item(S)))
+      Next
+      System.IO.File.WriteAllText(ManifestFile, content)
+    End If
     Return True
   End Function
 
