@@ -348,9 +348,8 @@ Public Module Tracing
 
     Public Sub TraceTo_File(ByVal Filename_in As String)
         myTextListener = Nothing
-        ' With OpenOrCreate an existing file is not truncated, and writing starts at its
-        ' beginning.
-        myTextListener = New System.diagnostics.TextWriterTraceListener(New System.IO.FileStream(Filename_in, IO.FileMode.OpenOrCreate))
+        ' With Create an existing file is truncated, so the file holds only this run's output.
+        myTextListener = New System.diagnostics.TextWriterTraceListener(New System.IO.FileStream(Filename_in, IO.FileMode.Create))
         System.diagnostics.Trace.Listeners.Add(myTextListener)
     End Sub
 
