@@ -65,6 +65,9 @@ Namespace garlador
             MakeTempFolder = ""
             Dim sTemp As String
             sTemp = MakeTempFile(TempPath_in, FolderPrefix_in)
+            If sTemp = "" Then
+                Exit Function
+            End If
             IO.File.Delete(sTemp)
             IO.Directory.CreateDirectory(sTemp)
             MakeTempFolder = sTemp
@@ -175,9 +178,13 @@ Namespace garlador
                 ReDim Bytes(Length - 1)
                 Do While Length > 0
                     Read = Stream_in.Read(Bytes, Offset, Length)
+                    If Read <= 0 Then
+                        Exit Do
+                    End If
                     Offset += Read
                     Length -= Read
                 Loop
+                ReDim Preserve Bytes(Offset - 1)
             Catch Exception As Exception
                 Tracing.TraceError("Util.Stream2TempFile", Exception)
                 Exit Function
