@@ -127,6 +127,9 @@ Namespace garlador
                 Dim EntryIndex_out As Integer
                 ' The name match ignores case.
                 EntryIndex_out = ZipFile_.FindEntry(EntryName_in, True)
+                If EntryIndex_out < 0 Then
+                    Return Nothing
+                End If
                 Dim E As ICSharpCode.SharpZipLib.Zip.ZipEntry
                 E = ZipFile_.EntryByIndex(EntryIndex_out)
                 Return E
@@ -160,6 +163,7 @@ Namespace garlador
                     Read = S.Read(Bytes_out, Offset, BytesNeeded)
                 Catch Exception As Exception
                     Tracing.TraceError(Me, Exception)
+                    S.Close()
                     Return False
                 End Try
                 Offset += Read
