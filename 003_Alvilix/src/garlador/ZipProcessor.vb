@@ -31,44 +31,50 @@ Public Class ZipProcessor
         Tracing.TraceInformation(Me, ResourceMessages.Zipp_Pros_Open() & ":  " & SourceFilename_)
 
         Dim ZipFile_ As New ZipFile(SourceFilename_)
+        Dim TargetStream_ As System.IO.FileStream = Nothing
+        Try
+            TargetStream_ = System.IO.File.Create(TargetFilename_)
 
-        Dim ZipFileWriteStream_ As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(System.IO.File.Create(TargetFilename_))
+            Dim ZipFileWriteStream_ As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(TargetStream_)
 
-        ZipFileWriteStream_.SetLevel(9)   '0 - 9
+            ZipFileWriteStream_.SetLevel(9)   '0 - 9
 
-        Dim ZipEntry_ As ICSharpCode.SharpZipLib.Zip.ZipEntry
-        Dim ZipEntryOutput_ As ICSharpCode.SharpZipLib.Zip.ZipEntry
-        Dim lngZipEntry As Integer
+            Dim ZipEntry_ As ICSharpCode.SharpZipLib.Zip.ZipEntry
+            Dim ZipEntryOutput_ As ICSharpCode.SharpZipLib.Zip.ZipEntry
+            Dim lngZipEntry As Integer
 
-        ' Entries are written in source order, each with a cloned header. Directories and empty
-        ' files get a header only.
-        For lngZipEntry = 0 To ZipFile_.ZipEntryCount - 1
-            ZipEntry_ = ZipFile_.ZipEntry(lngZipEntry)
-            If ZipEntry_.IsFile Then
-                Tracing.TraceInformation(Me, ResourceMessages.Zipp_Pros_File() & ":  " & ZipEntry_.Name & " (" & Format(ZipEntry_.Size, "#,##0") & " bytes)")
-            ElseIf ZipEntry_.IsDirectory Then
-                Tracing.TraceInformation(Me, ResourceMessages.Zipp_Pros_Folder() & ":  " & ZipEntry_.Name)
-            End If
-            ZipEntryOutput_ = ZipFile_.CloneZipEntry(ZipEntry_)
-            ZipFileWriteStream_.PutNextEntry(ZipEntryOutput_)
-            If ZipEntry_.Size > 0 Then
-                ' A failed read returns False before Finish, so the target archive is left
-                ' incomplete.
-                If Not ZipFile_.ReadEntry(ZipEntry_, ZipFileWriteStream_) Then
-                    Tracing.TraceError(Me, ResourceMessages.Zipp_Pros_UnRead())
-                    Return False
+            ' Entries are written in source order, each with a cloned header. Directories and empty
+            ' files get a header only.
+            For lngZipEntry = 0 To ZipFile_.ZipEntryCount - 1
+                ZipEntry_ = ZipFile_.ZipEntry(lngZipEntry)
+                If ZipEntry_.IsFile Then
+                    Tracing.TraceInformation(Me, ResourceMessages.Zipp_Pros_File() & ":  " & ZipEntry_.Name & " (" & Format(ZipEntry_.Size, "#,##0") & " bytes)")
+                ElseIf ZipEntry_.IsDirectory Then
+                    Tracing.TraceInformation(Me, ResourceMessages.Zipp_Pros_Folder() & ":  " & ZipEntry_.Name)
                 End If
-            End If
-            ZipFileWriteStream_.Flush()
-            ZipFileWriteStream_.CloseEntry()
-        Next
-        ' Finish writes the archive's central directory; without it the output is not a readable
-        ' zip.
-        ZipFileWriteStream_.Finish()
-        ZipFileWriteStream_.Close()
-        ZipFileWriteStream_ = Nothing
-        ZipFile_.Close()
-        ZipFile_ = Nothing
+                ZipEntryOutput_ = ZipFile_.CloneZipEntry(ZipEntry_)
+                ZipFileWriteStream_.PutNextEntry(ZipEntryOutput_)
+                If ZipEntry_.Size > 0 Then
+                    ' A failed read returns False before Finish, so the target archive is left
+                    ' incomplete.
+                    If Not ZipFile_.ReadEntry(ZipEntry_, ZipFileWriteStream_) Then
+                        Tracing.TraceError(Me, ResourceMessages.Zipp_Pros_UnRead())
+                        Return False
+                    End If
+                End If
+                ZipFileWriteStream_.Flush()
+                ZipFileWriteStream_.CloseEntry()
+            Next
+            ' Finish writes the archive's central directory; without it the output is not a readable
+            ' zip.
+            ZipFileWriteStream_.Finish()
+            ZipFileWriteStream_.Close()
+            ZipFileWriteStream_ = Nothing
+        Finally
+            If TargetStream_ IsNot Nothing Then TargetStream_.Close()
+            ZipFile_.Close()
+            ZipFile_ = Nothing
+        End Try
 
         Tracing.TraceInformation(Me, ResourceMessages.Zipp_Pros_Fnshd())
         Return True
