@@ -3,7 +3,7 @@ Option Explicit On
 
 Namespace garlador
 ''' <summary>
-''' Image object backed by System.Drawing (GDI+). Unload only drops the reference to the bitmap.
+''' Image object backed by System.Drawing (GDI+). Unload disposes the bitmap and drops the reference to it.
 ''' </summary>
 Public Class dotNet1_ImageObject
     Inherits ImageObject
@@ -15,6 +15,7 @@ Public Class dotNet1_ImageObject
 
     ' ****** Sub Unload ******
     Public Overloads Overrides Sub Unload()
+        If Not IsNothing(Bitmap_) Then Bitmap_.Dispose()
         Bitmap_ = Nothing
     End Sub
 
@@ -22,15 +23,12 @@ Public Class dotNet1_ImageObject
     Public Overloads Overrides Function Load( _
         ByVal Filename_in As String) As Boolean
 
-        Dim FileStream As IO.Stream
-
         Unload()
 
         Try
-            FileStream = IO.File.Open(Filename_in, IO.FileMode.Open, IO.FileAccess.Read)
-            Bitmap_ = New System.Drawing.Bitmap(FileStream)
-            FileStream.Close()
-            FileStream = Nothing
+            ' GDI+ reads the stream for as long as the bitmap lives, so the file is read into
+            ' memory and closed at once.
+            Bitmap_ = New System.Drawing.Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(Filename_in)))
         Catch exAll As Exception
             Tracing.TraceError(Me, exAll)
             Return False
@@ -188,9 +186,12 @@ Public Class dotNet1_ImageObject
         ' to 1 fall outside the 0 to 100 quality range.
         EncoderParameters.Param(0) = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Quality, CInt(QualityPercent_in * 100))
 
-        Bitmap_.Save(FileStream, ImageCodecInfo, EncoderParameters)
-        FileStream.Flush()
-        FileStream.Close()
+        Try
+            Bitmap_.Save(FileStream, ImageCodecInfo, EncoderParameters)
+            FileStream.Flush()
+        Finally
+            FileStream.Close()
+        End Try
         FileStream = Nothing
         Return True
 
@@ -213,9 +214,12 @@ Public Class dotNet1_ImageObject
         EncoderParameters = New System.Drawing.Imaging.EncoderParameters(1)
         EncoderParameters.Param(0) = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Quality, CLng(1))
 
-        Bitmap_.Save(FileStream, ImageCodecInfo, EncoderParameters)
-        FileStream.Flush()
-        FileStream.Close()
+        Try
+            Bitmap_.Save(FileStream, ImageCodecInfo, EncoderParameters)
+            FileStream.Flush()
+        Finally
+            FileStream.Close()
+        End Try
         FileStream = Nothing
         Return True
 
@@ -247,6 +251,7 @@ Public Class dotNet1_ImageObject
         Try
             Graphics = System.Drawing.Graphics.FromImage(Bitmap2)
         Catch exAll As Exception
+            Bitmap2.Dispose()
             Tracing.TraceError(Me, exAll)
             Return False
         End Try
@@ -261,6 +266,7 @@ Public Class dotNet1_ImageObject
 
         Graphics.Dispose()
         ' Bitmap_ is swapped only after drawing completes.
+        Bitmap_.Dispose()
         Bitmap_ = Bitmap2
 
         Return True
