@@ -600,7 +600,7 @@ LoadImageFile_Exit:
                     GoTo Process_Exit
                 End If
                 ' resize the image
-                If Not objCurrStandardCompression.CompressionType = 3 Then
+                If Not objCurrStandardCompression.CompressionType = IMAGE_FORMAT.IF_PNG Then
                     If objCurrStandardCompression.ImageResizeOversized Then
                         ' The factor scales both sides equally; for example, 1600x1200 at 0.5
                         ' becomes 800x600.
@@ -615,10 +615,10 @@ LoadImageFile_Exit:
                 IO.File.Delete(sFileLoaded)
                 sFileLoaded = Util.MakeTempFile("", "garlador")
                 ' Save resized image
-                If objCurrStandardCompression.CompressionType = 3 Then
+                If objCurrStandardCompression.CompressionType = IMAGE_FORMAT.IF_PNG Then
                     ' PNG
                     bImgageCopyCreated = ImageObject.SavePNG(sFileLoaded)
-                ElseIf objCurrStandardCompression.CompressionType = 2 Then
+                ElseIf objCurrStandardCompression.CompressionType = IMAGE_FORMAT.IF_JPG Then
                     ' JPG
                     bImgageCopyCreated = ImageObject.SaveJPG(sFileLoaded, 1.0F)
                 Else

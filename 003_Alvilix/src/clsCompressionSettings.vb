@@ -324,10 +324,10 @@ Public Class clsCompressionSettings
         Get
             'Modus 4.0 changes the image compression lossless algorithm to PNG.
             If gsAlgorithmTactic = ALGORITHM_TACTIC.COMPRESSION_TACTIC_A Or CurrShapeIsTransparent Then
-                ' 3 goes with the PNG level and factor, 2 with the JPEG ones.
-                CompressionType = 3
+                ' PNG goes with the PNG level and factor, JPEG with the JPEG ones.
+                CompressionType = IMAGE_FORMAT.IF_PNG
             Else
-                CompressionType = 2
+                CompressionType = IMAGE_FORMAT.IF_JPG
             End If
         End Get
     End Property
