@@ -487,7 +487,7 @@ Public Class frmProgress
             ' running with a zero source total.
             If nTfSz > 0 Then
                 lbl13.Text = System.Math.Round(nTfSz / (1024 * 1024), 2) & " MB"
-                nComp = System.Math.Round((CLng(nPlSz) - CLng(nTfSz)) / CLng(nPlSz) * 100, 1)
+                nComp = System.Math.Round((nPlSz - nTfSz) / nPlSz * 100, 1)
                 If nComp > 99 Then nComp = 99
                 lbl14.Text = nComp & " %"
                 lbl5.Text = lTime & " " & ResourceMessages.frmPrg_lbl5txt

@@ -397,24 +397,24 @@ Partial Public Class frmProgressExt
 		Try
 			Dim iCompressCount As Integer = 0
 			' Totals are Long, so sums past 2,147,483,647 bytes still fit.
-			Dim iTotalOriginalBytes As Long = 0
-			Dim iTotalTargetBytes As Long = 0
+			Dim lTotalOriginalBytes As Long = 0
+			Dim lTotalTargetBytes As Long = 0
 			Dim dPercentCompressed As Double = 0
 
 			' With one file, its original size counts even when it was not compressed. With
 			' several, only compressed files enter any total.
 			If collFilesToCompress.Count = 1 Then
 				Dim oTmp As clsPresentationFile = collFilesToCompress(0)
-				iTotalOriginalBytes = oTmp.SourceFileSize
+				lTotalOriginalBytes = oTmp.SourceFileSize
 				If collFilesToCompress(0).IsProcessed Then
 					If collFilesToCompress(0).TargetFileIsCompressed Then
 						iCompressCount = 1
-						iTotalOriginalBytes = oTmp.SourceFileSize
-						iTotalTargetBytes = oTmp.TargetFileSize
+						lTotalOriginalBytes = oTmp.SourceFileSize
+						lTotalTargetBytes = oTmp.TargetFileSize
 					Else
 						iCompressCount = 0
-						iTotalOriginalBytes = oTmp.SourceFileSize
-						iTotalTargetBytes = 0
+						lTotalOriginalBytes = oTmp.SourceFileSize
+						lTotalTargetBytes = 0
 						lbl5.Text = ResourceMessages.frmPrg_Crtmsg7()
 					End If
 				End If
@@ -422,18 +422,18 @@ Partial Public Class frmProgressExt
 				For Each otmpFile As clsPresentationFile In collFilesToCompress
 					If otmpFile.TargetFileIsCompressed Then
 						iCompressCount = iCompressCount + 1
-						iTotalOriginalBytes += otmpFile.SourceFileSize
-						iTotalTargetBytes += otmpFile.TargetFileSize
+						lTotalOriginalBytes += otmpFile.SourceFileSize
+						lTotalTargetBytes += otmpFile.TargetFileSize
 					End If
 				Next
 			End If
 
 			lbl11.Text = CStr(iCompressCount)
 			' Example: 3,600,000 bytes shows as 3.43 MB.
-			lbl12.Text = CStr(Math.Round(iTotalOriginalBytes / 1048576, 2)) & " MB"
-			If iTotalTargetBytes > 0 Then
-				lbl13.Text = CStr(Math.Round(iTotalTargetBytes / 1048576, 2)) & " MB"
-				dPercentCompressed = Math.Round((CLng(iTotalOriginalBytes) - CLng(iTotalTargetBytes)) / CLng(iTotalOriginalBytes) * 100, 1)
+			lbl12.Text = CStr(Math.Round(lTotalOriginalBytes / 1048576, 2)) & " MB"
+			If lTotalTargetBytes > 0 Then
+				lbl13.Text = CStr(Math.Round(lTotalTargetBytes / 1048576, 2)) & " MB"
+				dPercentCompressed = Math.Round((lTotalOriginalBytes - lTotalTargetBytes) / lTotalOriginalBytes * 100, 1)
 				If dPercentCompressed > 99 Then
 					'never show 100% compression, cap it at 99%
 					dPercentCompressed = 99
