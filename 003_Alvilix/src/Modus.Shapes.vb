@@ -467,7 +467,7 @@ ShapeExport_Exit:
     Private Function LoadImageFile(ByRef shape_In As Microsoft.Office.Interop.PowerPoint.Shape, ByRef sFile As String) As Boolean
         Dim sExportedFile As String
         Dim bTemp As Boolean = False
-        Dim DirVeiw As System.IO.DirectoryInfo
+        Dim DirView As System.IO.DirectoryInfo
         Dim lVersion As Integer
         Dim ErrorOccured As Boolean = False
 
@@ -477,7 +477,7 @@ ShapeExport_Exit:
             If lVersion < 10 Then  'PowerPoint 97/2000
                 GoTo LoadImageFile_Exit
             End If
-            DirVeiw = Me.ExportEmfShape(shape_In, sExportedFile)
+            DirView = Me.ExportEmfShape(shape_In, sExportedFile)
             sFile = sExportedFile
             bTemp = System.IO.File.Exists(sExportedFile)
             System.Windows.Forms.Application.DoEvents()
@@ -497,7 +497,7 @@ LoadImageFile_Exit:
     Public Sub ProcessPhotoImage(ByRef shape_In As Microsoft.Office.Interop.PowerPoint.Shape)
         Dim bWasCreatedOK As Boolean
         Dim bTemp As Boolean = False
-        Dim bImgageCopyCreated As Boolean
+        Dim bImageCopyCreated As Boolean
         Dim ImageObject As ImageObject = Nothing
         Dim sFileLoaded As String
         Dim ImageRange As Single
@@ -533,7 +533,7 @@ LoadImageFile_Exit:
         Dim PowerPointShapeNew As Microsoft.Office.Interop.PowerPoint.Shape
         Dim bLoadOk As Boolean
         Dim bTemp As Boolean = False
-        Dim bImgageCopyCreated As Boolean
+        Dim bImageCopyCreated As Boolean
         Dim ImageObject As ImageObject = Nothing
         Dim sFileLoaded As String
         Dim mShRotate As Single
@@ -617,10 +617,10 @@ LoadImageFile_Exit:
                 ' Save resized image
                 If objCurrStandardCompression.CompressionType = IMAGE_FORMAT.IF_PNG Then
                     ' PNG
-                    bImgageCopyCreated = ImageObject.SavePNG(sFileLoaded)
+                    bImageCopyCreated = ImageObject.SavePNG(sFileLoaded)
                 ElseIf objCurrStandardCompression.CompressionType = IMAGE_FORMAT.IF_JPG Then
                     ' JPG
-                    bImgageCopyCreated = ImageObject.SaveJPG(sFileLoaded, 1.0F)
+                    bImageCopyCreated = ImageObject.SaveJPG(sFileLoaded, 1.0F)
                 Else
                     Tracing.TraceWarning(Me, vbTab & ResourceMessages.MdsShps_PrcShp_TWUS)
                     GoTo Process_Exit
@@ -943,7 +943,7 @@ ShapeIsTransparent_Exit:
         Dim PowerPointShapeNew As Microsoft.Office.Interop.PowerPoint.Shape
         Dim bLoadOk As Boolean
         Dim bTemp As Boolean = False
-        Dim bImgageCopyCreated As Boolean
+        Dim bImageCopyCreated As Boolean
         Dim ImageObject As ImageObject = Nothing
         Dim sFileLoaded As String
         Dim lVersion As Integer
@@ -982,7 +982,7 @@ ShapeIsTransparent_Exit:
                 ' resize the image
 
                 Dim ImageRange As Single = 0.5
-                Dim DirVeiw As System.IO.DirectoryInfo
+                Dim DirView As System.IO.DirectoryInfo
 
                 If ImageObject.Resize("2in", "2in") = False Then
                     Tracing.TraceWarning(Me, ResourceMessages.MdsShps_PrcShp_TWOS)
@@ -990,11 +990,11 @@ ShapeIsTransparent_Exit:
                 End If
 
                 IO.File.Delete(sFileLoaded)
-                DirVeiw = New System.IO.DirectoryInfo(sFileLoaded.Substring(0, sFileLoaded.LastIndexOf("\")))
-                DirVeiw.Delete(True)
+                DirView = New System.IO.DirectoryInfo(sFileLoaded.Substring(0, sFileLoaded.LastIndexOf("\")))
+                DirView.Delete(True)
                 sFileLoaded = Util.MakeTempFile("", "garlador")
                 ' Save resized image
-                bImgageCopyCreated = ImageObject.SavePNG(sFileLoaded)
+                bImageCopyCreated = ImageObject.SavePNG(sFileLoaded)
             End If
             ' Check to see if image is converted to JPG format successfully
             If New System.IO.FileInfo(sFileLoaded).Length > 0 Then

@@ -112,16 +112,16 @@ Public Class frmBeginExt
 
         Dim folders As String()
         Dim FolderName As String
-        Dim sartialFileName As String
+        Dim sPartialFileName As String
 
         Dim files() As String = Directory.GetFiles(sDir, sFilter)
         Dim SourceFile As String
 
-        Dim clsPacckFile As clsPresentationFile
+        Dim objPresentationFile As clsPresentationFile
 
         For Each SourceFile In files
-            clsPacckFile = New clsPresentationFile
-            clsPacckFile.SourceFileFullName = SourceFile
+            objPresentationFile = New clsPresentationFile
+            objPresentationFile.SourceFileFullName = SourceFile
 
             If Me.TargetFolderName <> String.Empty Then
                 ' Strips the chosen root folder from the current folder to get the subfolder path.
@@ -129,15 +129,15 @@ Public Class frmBeginExt
                 ' "D:\Out\", the remainder is "\Q1\Sales", the leading "\" is then removed, and
                 ' the target becomes "D:\Out\Q1\Sales\". In the root folder itself the remainder
                 ' is empty and the target folder is used as is.
-                sartialFileName = sDir.Remove(0, Me.folderNameForMultipleFiles.Length)
-                If sartialFileName.Length > 0 Then
-                    sartialFileName = sartialFileName.TrimStart("\"c)
-                    clsPacckFile.TargetFileFullName = Me.TargetFolderName & sartialFileName & "\"
+                sPartialFileName = sDir.Remove(0, Me.folderNameForMultipleFiles.Length)
+                If sPartialFileName.Length > 0 Then
+                    sPartialFileName = sPartialFileName.TrimStart("\"c)
+                    objPresentationFile.TargetFileFullName = Me.TargetFolderName & sPartialFileName & "\"
                 Else
-                    clsPacckFile.TargetFileFullName = Me.TargetFolderName
+                    objPresentationFile.TargetFileFullName = Me.TargetFolderName
                 End If
             End If
-            collFilesToCompress.Add(clsPacckFile)
+            collFilesToCompress.Add(objPresentationFile)
 
         Next
 
