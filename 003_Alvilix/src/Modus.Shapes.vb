@@ -469,7 +469,6 @@ ShapeExport_Exit:
         Dim bTemp As Boolean = False
         Dim DirView As System.IO.DirectoryInfo
         Dim lVersion As Integer
-        Dim ErrorOccured As Boolean = False
 
         Try
             Tracing.TraceInformation(Me, "LoadImageFile start 1")
@@ -482,7 +481,6 @@ ShapeExport_Exit:
             bTemp = System.IO.File.Exists(sExportedFile)
             System.Windows.Forms.Application.DoEvents()
         Catch ex As Exception
-            ErrorOccured = True
             bTemp = False
         End Try
 
