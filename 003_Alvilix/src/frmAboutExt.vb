@@ -17,7 +17,7 @@ Public Class frmAboutExt
 
 #End Region
 
-    Private Sub FrmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAboutExt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Text = ResourceMessages.frmAbt_Text
         lblName.Text = ResourceMessages.frmAbt_PrdName

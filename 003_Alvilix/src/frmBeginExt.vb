@@ -161,7 +161,7 @@ Public Class frmBeginExt
         InitializeComponent()
     End Sub
 
-    Private Sub frmBegin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmBeginExt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '+Set Disclaimer message
         If HideLogo() = True Then

@@ -12,7 +12,7 @@ Partial Public Class frmOptionsExt
     ''' Fills the form from the globals. Labels must be loaded first, because the title and the
     ''' example label set here overwrite the plain resource text.
     ''' </summary>
-    Private Sub frmOptions_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmOptionsExt_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PopulateDisplayTextOfCtrl()
         ' Pending window messages, including any queued input, are handled at this point, before
         ' the globals are read.

@@ -79,7 +79,7 @@ Public Class frmProgress
         garlador.Tracing.Trace_AddThreadName = CBool(garlador.ConfigGlobal.AppConfig("Trace", "AddThreadName", "False"))
         garlador.Tracing.Trace_AddTimestamp = CBool(garlador.ConfigGlobal.AppConfig("Trace", "AddTimestamp", "False"))
         ' CBool and CInt throw if the INI holds a value they cannot convert. The Catch in
-        ' frmMain_Load then skips the rest of Load, including the timer start.
+        ' frmProgress_Load then skips the rest of Load, including the timer start.
         garlador.Tracing.Trace_ContextWidth = CInt(garlador.ConfigGlobal.AppConfig("Trace", "ContextWidth", "-1"))
 
         garlador.Tracing.Trace_TypeMask = garlador.ConfigGlobal.AppConfig("Trace", "TypeMask", "IWE")
@@ -141,7 +141,7 @@ Public Class frmProgress
 #End Region
 #Region "Private Procedure to Compress the slide images"
 
-    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProgress_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
 
@@ -181,7 +181,7 @@ Public Class frmProgress
         End Try
     End Sub
 
-    Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmProgress_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         Try
 

@@ -105,7 +105,7 @@ Partial Public Class frmProgressExt
 		Tracing.TraceInformation(Me, "")
 	End Sub
 
-	Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmProgressExt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Try
 			If HideLogo() Then
 				Label7.Visible = False
@@ -149,7 +149,7 @@ Partial Public Class frmProgressExt
 
 	End Sub
 
-	Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+	Private Sub frmProgressExt_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 		Try
 			' Releases the thumbnails before the form goes away.
 			LeadCompress.Image = Nothing
