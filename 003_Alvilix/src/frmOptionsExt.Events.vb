@@ -290,7 +290,10 @@ Partial Public Class frmOptionsExt
     End Sub
 
     Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click
-        If TabControl1.SelectedIndex = 1 Then rdCustom.Checked = True : rdCustom_Click(sender, e)
+        If TabControl1.SelectedIndex = 1 Then
+            rdCustom.Checked = True
+            rdCustom_Click(sender, e)
+        End If
         'btnDefaults only needs to work on the Custom Options tab
         If TabControl1.SelectedIndex = 1 Then
             buttonCustom.Enabled = True
