@@ -176,6 +176,12 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub HexStrings_KeepTheValue()
+        Assert.Equal("000000ff", garlador.Util.MakeHexString(255))
+        Assert.Equal("0000-00ff", garlador.Util.MakeHexString(255, True))
+    End Sub
+
+    <Fact>
     Public Sub TempFiles_AreMadeEmptyInThisMachinesTempFolder()
         Dim fromUtil As String = garlador.Util.MakeTempFile("", "img")
         Dim fromMisc As String = LFS_TempFileName("", "mds")

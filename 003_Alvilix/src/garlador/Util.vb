@@ -105,13 +105,13 @@ Namespace garlador
         End Sub
 
         ''' <summary>
-        ''' Hex digits are padded on the right to 8, optionally split after 4, then lowercased: 255
-        ''' gives "ff000000" or "ff00-0000", and -1 gives "ffffffff".
+        ''' Hex digits are padded on the left to 8, optionally split after 4, then lowercased: 255
+        ''' gives "000000ff" or "0000-00ff", and -1 gives "ffffffff".
         ''' </summary>
         Public Function MakeHexString(ByVal Value_in As Integer, Optional ByVal Split_in As Boolean = False) As String
             Dim s As String
             s = Hex(Value_in)
-            s = s.PadRight(8, "0")
+            s = s.PadLeft(8, "0")
             If Split_in Then
                 s = s.Insert(4, "-")
             End If
