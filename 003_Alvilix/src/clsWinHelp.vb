@@ -116,7 +116,7 @@ Public Class clsWinHelp
 	Private Const HH_FTS_DEFAULT_PROXIMITY As Short = (-1)
 
 	Private Structure tagHH_FTS_QUERY
-		Public cbStruct As Short ' Structure size - sizeof(tagHH_FTS_QUERY)
+		Public cbStruct As Integer ' Structure size - sizeof(tagHH_FTS_QUERY)
 		Public fUniCodeStrings As Boolean ' TRUE if all strings are unicode.
 		Public pszSearchQuery As String ' String containing the search query.
 		Public iProximity As Integer ' iProximity.
@@ -131,6 +131,7 @@ Public Class clsWinHelp
 	''' marshals String arguments as ANSI.
 	''' </summary>
 	Public Declare Function HTMLHelp Lib "hhctrl.ocx" Alias "HtmlHelpA" (ByVal hWnd As IntPtr, ByVal lpHelpFile As String, ByVal uCommand As Int32, ByVal dwData As Int32) As Int32
+	Private Declare Function HTMLHelp Lib "hhctrl.ocx" Alias "HtmlHelpA" (ByVal hWnd As IntPtr, ByVal lpHelpFile As String, ByVal uCommand As Int32, ByRef dwData As tagHH_FTS_QUERY) As Int32
 	Private Declare Function WinHelp Lib "user32" Alias "WinHelpA" (ByVal Hwnd As Integer, ByVal lpFileName As String, ByVal wCommand As Integer, ByVal dwData As Integer) As Integer
 	Private Declare Function WinHelpString Lib "user32" Alias "WinHelpA" (ByVal Hwnd As Integer, ByVal lpFileName As String, ByVal wCommand As Integer, ByVal dwData As String) As Integer
 	Private Declare Function FindFirstFile Lib "kernel32" Alias "FindFirstFileA" (ByVal lpFileName As String, ByRef lpFindFileData As WIN32_FIND_DATA) As Integer
@@ -257,7 +258,14 @@ EH:
 			End If
 		ElseIf m_sFileType = m_iFileType.cFileTypeHTMLHelp Then
 			Dim hInt As New IntPtr(m_lHWndOwner)
-			If HTMLHelp(hInt, m_sFileName, HH_DISPLAY_SEARCH, Keyword) = False Then
+			' HH_DISPLAY_SEARCH takes the query structure, not the keyword itself.
+			With m_tSearchQuery
+				.cbStruct = Runtime.InteropServices.Marshal.SizeOf(m_tSearchQuery)
+				.pszSearchQuery = Keyword
+				.iProximity = HH_FTS_DEFAULT_PROXIMITY
+				.fExecute = True
+			End With
+			If HTMLHelp(hInt, m_sFileName, HH_DISPLAY_SEARCH, m_tSearchQuery) = False Then
 				On Error GoTo 0 : Tracing.TraceError(Me, Reflection.Assembly.GetExecutingAssembly.GetName().Name & "::clsWinHelp" & ResourceMessages.S_ERR_CallToWinHelpFailed) ' Error: Call to WinHelp API failed
 			End If
 		End If

@@ -154,6 +154,7 @@ Public Class SettingsTests
                 gWinHelp.Filename = helpFile
                 gWinHelp.ShowContents()
                 gWinHelp.ShowIndex()
+                gWinHelp.Search("compress")
             Finally
                 Diagnostics.Trace.Listeners.Remove(listener)
             End Try
@@ -162,14 +163,14 @@ Public Class SettingsTests
     End Function
 
     <Fact>
-    Public Sub Help_ContentsAndIndex_OpenTheHelpFile()
+    Public Sub Help_ContentsIndexAndSearch_OpenTheHelpFile()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
         IO.Directory.CreateDirectory(folder)
         IO.File.WriteAllText(IO.Path.Combine(folder, "obrira_help.chm"), "help")
         Try
             Assert.Empty(HelpErrors(folder & "\obrira_help.chm"))
-            ' A missing file: the file name and both viewer calls are reported.
-            Assert.Equal(3, HelpErrors(folder & "\missing.chm").Count)
+            ' A missing file: the file name and the three viewer calls are reported.
+            Assert.Equal(4, HelpErrors(folder & "\missing.chm").Count)
         Finally
             IO.Directory.Delete(folder, True)
         End Try
